@@ -1,0 +1,218 @@
+Imports System.Text.RegularExpressions
+
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+#Region "Declarations"
+
+    Dim URLsfound As Collection
+    Dim r As Regex
+    Dim sitesfound As Collection
+
+    Dim Info As Collection
+    Dim InfoGlobal As Collection
+
+    Dim RunningMode As String
+    Dim BackgroundWorker1_running As Boolean
+
+    Dim RalverenDataPath As String
+    Dim projectSS As String
+
+    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Friend WithEvents ListView1 As System.Windows.Forms.ListView
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents TextBox21 As System.Windows.Forms.TextBox
+    Friend WithEvents ComboBox8 As System.Windows.Forms.ComboBox
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+
+#End Region
+
+    Private Sub checkandcreatedirectories()
+
+        Dim record As String
+        Dim i As Integer
+        Dim url1 As String
+        Dim CR As ListViewItem
+
+        Dim result, result1, unique As Boolean
+
+        If Not My.Computer.FileSystem.DirectoryExists(RalverenDataPath) Then My.Computer.FileSystem.CreateDirectory(RalverenDataPath)
+
+        Try
+            If My.Computer.FileSystem.FileExists(RalverenDataPath & "\Sitesfound.dat") Then
+                FileOpen(2, RalverenDataPath & "\Sitesfound.dat", OpenMode.Input)
+                ToolStripStatusLabel1.Text = "Project: " & projectSS & "       Loading sites database - Please Wait"
+                Do Until EOF(2)
+                    sitesfound.Add(LineInput(2))
+                Loop
+                FileClose(2)
+
+                ' Only fields 1, 8 and 9 of each parsed record are shown, as the item text and two
+                ' subitems.
+                Dim record1(20) As Object
+                i = 0
+                For Each record In sitesfound
+                    i = i + 1
+                    record1 = ParseRecord(record)
+                    CR = New ListViewItem
+                    CR.Text = (record1(1))
+                    CR.SubItems.Add(record1(8))
+                    CR.SubItems.Add(record1(9))
+                    ListView1.Items.Add(CR)
+                Next
+                ToolStripStatusLabel1.Text = "Project: " & projectSS & "       Sitesfound Database loaded"
+            Else
+                FileOpen(2, RalverenDataPath & "\Sitesfound.dat", OpenMode.Output)
+                FileClose(2)
+            End If
+        Catch
+            ' Each block closes only its own file number. Exit Sub then skips everything after it,
+            ' including building the regex and resetting the worker flag.
+            FileClose(2)
+            MsgBox("Site File control problem")
+            Exit Sub
+        End Try
+
+        Label4.Text = "Sites " & sitesfound.Count.ToString
+
+        Try
+            If My.Computer.FileSystem.FileExists(RalverenDataPath & "\URLsfound.dat") Then
+                FileOpen(1, RalverenDataPath & "\URLsfound.dat", OpenMode.Input)
+                ToolStripStatusLabel1.Text = "Project: " & projectSS & "       Loading URL database - Please Wait"
+                Do Until EOF(1)
+                    URLsfound.Add(LineInput(1))
+                Loop
+                FileClose(1)
+                ToolStripStatusLabel1.Text = "Project: " & projectSS & "       URL Database loaded"
+            Else
+                FileOpen(1, RalverenDataPath & "\URLsfound.dat", OpenMode.Output)
+                FileClose(1)
+            End If
+        Catch
+            FileClose(1)
+            MsgBox("URL File control problem")
+            Exit Sub
+        End Try
+        Label6.Text = "Links " & URLsfound.Count.ToString
+
+        Try
+            If My.Computer.FileSystem.FileExists(RalverenDataPath & "\Info.dat") Then
+                FileOpen(3, RalverenDataPath & "\Info.dat", OpenMode.Input)
+                ToolStripStatusLabel1.Text = "Project: " & projectSS & "       Loading Info database - Please Wait"
+                ' Info is cleared so a reload replaces the entries instead of appending to them.
+                Info.Clear()
+                Do Until EOF(3)
+                    Info.Add(LineInput(3))
+                Loop
+                FileClose(3)
+                ToolStripStatusLabel1.Text = "Project: " & projectSS & "       Ralveren Database loaded"
+            Else
+                FileOpen(3, RalverenDataPath & "\Info.dat", OpenMode.Output)
+                FileClose(3)
+                ' A new Info.dat is seeded with the current values, so the readinfo calls for
+                ' these keys below find them.
+                writeinfo("combobox1", Me.ComboBox1.Text)
+                writeinfo("textbox21", Me.TextBox21.Text)
+            End If
+        Catch
+            FileClose(3)
+            MsgBox("Info File control problem")
+            Exit Sub
+        End Try
+
+        Try
+            ' InfoGlobal.dat sits at one fixed path outside the project folder, so its settings
+            ' and project list are shared by every project.
+            If My.Computer.FileSystem.FileExists("C:\Program Files\Ralveren\Ralverendata\InfoGlobal.dat") Then
+                FileOpen(4, "C:\Program Files\Ralveren\Ralverendata\InfoGlobal.dat", OpenMode.Input)
+                ToolStripStatusLabel1.Text = "Project: " & projectSS & "       Loading Info database - Please Wait"
+                InfoGlobal.Clear()
+                Do Until EOF(4)
+                    InfoGlobal.Add(LineInput(4))
+                Loop
+                FileClose(4)
+                ToolStripStatusLabel1.Text = "Project: " & projectSS & "       Ralveren Database loaded"
+            Else
+                FileOpen(4, "C:\Program Files\Ralveren\Ralverendata\InfoGlobal.dat", OpenMode.Output)
+                FileClose(4)
+            End If
+        Catch
+            FileClose(4)
+            MsgBox("Info Global File control problem")
+            Exit Sub
+        End Try
+        result = My.Computer.FileSystem.DirectoryExists(RalverenDataPath & "\email")
+        If result = False Then CreateEmails()
+
+        result1 = My.Computer.FileSystem.DirectoryExists(RalverenDataPath & "\templates")
+        If result1 = False Then CreateTemplates()
+
+        ComboBox1.Text = readinfo("combobox1")
+        TextBox21.Text = readinfo("textbox21")
+
+        Dim url As String
+        Dim pos, leng, st As Integer
+        unique = False
+        url = readinfoGlobal("projurlstr")
+        If url <> "" Then
+            leng = url.Length
+            st = 1
+            ComboBox1.Items.Clear()
+            ' IndexOf is 0-based and Mid is 1-based, so a separator found at 0-based pos ends the
+            ' entry at 1-based pos, and pos + 2 is the first character after it. For "abc¦de¦",
+            ' pos 3 gives "abc" and st becomes 5; pos 6 then gives "de" and st becomes 8, which
+            ' ends the loop.
+            Do While leng - st > 1
+                pos = url.IndexOf("¦", st)
+                If pos <> -1 Then
+                    url1 = ""
+                    url1 = Mid(url, st, pos - st + 1)
+                    ComboBox1.Items.Add(url1)
+                End If
+                st = pos + 2
+            Loop
+        End If
+
+        'If combobox is empty (no projects to restore) either bcos Info/InfoGlobal deleted or start for 1st time
+        If ComboBox1.Items.Count = 0 And ComboBox1.Text <> "" Then
+            ComboBox1.Items.Add(ComboBox1.Text)
+            url = readinfoGlobal("projurlstr")
+            url = url & ComboBox1.Text & "¦"
+            writeinfoGlobal("projurlstr", url)
+        End If
+        ' These are read again after the project list has been rebuilt, so the shown text matches
+        ' the saved value.
+        ComboBox1.Text = readinfo("combobox1")
+        TextBox21.Text = readinfo("textbox21")
+
+        TextBox1.Text = readinfo("textbox1")
+
+        readmailinfo()
+        ComboBox8.Text = "10"
+
+        ' SMTP credentials come from the global file, not the per-project one.
+        SMTPpassword = readinfoGlobal("SMTPpassword")
+        SMTPusername = readinfoGlobal("SMTPusername")
+
+        ' Group 1 takes an href value either in double quotes or up to the next whitespace.
+        ' href="a b" gives a b, and href=x.htm gives x.htm.
+        r = New Regex("href\s*=\s*(?:""(?<1>[^""]*)""|(?<1>\S+))", RegexOptions.IgnoreCase Or RegexOptions.Compiled)
+
+        BackgroundWorker1_running = False
+
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        ' RunWorkerAsync throws if the worker is already busy, so a click while it is flagged as
+        ' running does nothing.
+        If BackgroundWorker1_running = True Then
+        Else
+            RunningMode = "findlinks"
+            BackgroundWorker1.RunWorkerAsync()
+        End If
+    End Sub
+
+End Class
