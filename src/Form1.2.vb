@@ -417,7 +417,7 @@ Partial Public Class Form1
                             ' fallback.
                             If linkurl.Domain = "" Then
                                 linkurl.Domain = linkurl.FullURL
-                                If Right(linkurl.Domain, 1) <> "/" Then
+                                If Strings.Right(linkurl.Domain, 1) <> "/" Then
                                     linkurl.Domain = linkurl.Domain & "/"
                                 End If
                             End If

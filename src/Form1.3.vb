@@ -128,19 +128,19 @@ noresult:
     ''' </summary>
     Sub cleanuponexit()
 
-        If My.Computer.FileSystem.FileExists(RalverenDataPath & "\URLsFound.dat") Then My.Computer.FileSystem.DeleteFile(RalverenDataPath & "\URLsFound.dat")
+        If My.Computer.FileSystem.FileExists(RalverenDataPath & "\URLsfound.dat") Then My.Computer.FileSystem.DeleteFile(RalverenDataPath & "\URLsfound.dat")
 
 
-        FileOpen(1, RalverenDataPath & "\URLsFound.dat", OpenMode.Append)
+        FileOpen(1, RalverenDataPath & "\URLsfound.dat", OpenMode.Append)
         Dim strReadLine As String = ""
         For Each strReadLine In URLsfound
             PrintLine(1, strReadLine)
         Next
         FileClose(1)
 
-        If My.Computer.FileSystem.FileExists(RalverenDataPath & "\SitesFound.dat") Then My.Computer.FileSystem.DeleteFile(RalverenDataPath & "\SitesFound.dat")
+        If My.Computer.FileSystem.FileExists(RalverenDataPath & "\Sitesfound.dat") Then My.Computer.FileSystem.DeleteFile(RalverenDataPath & "\Sitesfound.dat")
 
-        FileOpen(2, RalverenDataPath & "\SitesFound.dat", OpenMode.Append)
+        FileOpen(2, RalverenDataPath & "\Sitesfound.dat", OpenMode.Append)
         Dim strReadLine2 As String = ""
         For Each strReadLine2 In sitesfound
             PrintLine(2, strReadLine2)

@@ -128,22 +128,22 @@ Partial Public Class Form1
                 writeinfoGlobal("projurlstr", temps)
             End If
         End If
-        If My.Computer.FileSystem.FileExists(RalverenDataPath & "\URLsFound.dat") Then
+        If My.Computer.FileSystem.FileExists(RalverenDataPath & "\URLsfound.dat") Then
             ' Deleting first means the Append below writes a fresh file rather than adding to the
             ' old one.
-            My.Computer.FileSystem.DeleteFile(RalverenDataPath & "\URLsFound.dat")
+            My.Computer.FileSystem.DeleteFile(RalverenDataPath & "\URLsfound.dat")
         End If
-        FileOpen(1, RalverenDataPath & "\URLsFound.dat", OpenMode.Append)
+        FileOpen(1, RalverenDataPath & "\URLsfound.dat", OpenMode.Append)
         Dim s1 As String
         s1 = ""
         For Each s1 In URLsfound
             PrintLine(1, s1)
         Next
         FileClose(1)
-        If My.Computer.FileSystem.FileExists(RalverenDataPath & "\SitesFound.dat") Then
-            My.Computer.FileSystem.DeleteFile(RalverenDataPath & "\SitesFound.dat")
+        If My.Computer.FileSystem.FileExists(RalverenDataPath & "\Sitesfound.dat") Then
+            My.Computer.FileSystem.DeleteFile(RalverenDataPath & "\Sitesfound.dat")
         End If
-        FileOpen(2, RalverenDataPath & "\SitesFound.dat", OpenMode.Append)
+        FileOpen(2, RalverenDataPath & "\Sitesfound.dat", OpenMode.Append)
         Dim s2 As String
         s2 = ""
         For Each s2 In sitesfound
@@ -205,8 +205,6 @@ Partial Public Class Form1
         ListView1.Refresh()
 
         Try
-            ' Windows paths ignore case, so this is the same file that was saved as SitesFound.dat
-            ' above.
             If My.Computer.FileSystem.FileExists(RalverenDataPath & "\Sitesfound.dat") Then
 
                 FileOpen(2, RalverenDataPath & "\Sitesfound.dat", OpenMode.Input)

@@ -28,7 +28,41 @@ Partial Public Class Form1
     Friend WithEvents ComboBox8 As System.Windows.Forms.ComboBox
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
 
+    Dim tooltip1 As ToolTip
+    Dim Groupbox As Collection
+    Dim auditcollection As Collection
+    Dim maxsitesfound As Integer
+    Dim OnlyLinkPhrase As Boolean
+    Dim pathtodirectory As String
+    Dim maxlinks As Integer
+    Dim requestScrape As System.Net.HttpWebRequest
+    Dim responseScrape As System.Net.HttpWebResponse
+    Dim domain As String
+    Dim urlEntered As String
+
 #End Region
+
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        URLsfound = New Collection
+        sitesfound = New Collection
+        Info = New Collection
+        InfoGlobal = New Collection
+        URLsfoundinSE = New Collection
+        maintsitesfound = New Collection
+        Groupbox = New Collection
+        auditcollection = New Collection
+        linkurl = New linkURL
+        tooltip1 = New ToolTip
+        RalverenDataPath = "C:\Program Files\Ralveren\Ralverendata"
+        projectSS = "Default"
+        checkandcreatedirectories()
+        tooltips = readinfoGlobal("tooltips") <> "false"
+        CheckBox2.Checked = Not tooltips
+    End Sub
+
+    Function removewhitespace(ByVal textstring As String) As String
+        Return Regex.Replace(Trim(textstring), "\s+", " ")
+    End Function
 
     Private Sub checkandcreatedirectories()
 
