@@ -10,7 +10,6 @@ Module TestHelpers
     Public Const DataFolder As String = "C:\Program Files\Ralveren\Ralverendata"
     Public Const WebPort As Integer = 18080
     Dim webstarted As Boolean
-    Public BrowserLog As String
 
     Function NewForm() As Form1
         Dim folder As String = Path.Combine(Path.GetTempPath(), "ralveren-" & Guid.NewGuid().ToString("N"))
@@ -19,7 +18,6 @@ Module TestHelpers
         If Not webstarted Then
             WebStandIn.WebStandIn.Start(WebPort)
             WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", WebPort)
-            UseBrowserStandIn()
             webstarted = True
         End If
         Return StartForm()
@@ -129,21 +127,22 @@ Module TestHelpers
         Application.DoEvents()
     End Sub
 
-    ' Process.Start of a URL or file runs xdg-open; this one writes what it was given to a file.
-    Sub UseBrowserStandIn()
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "ralveren-browser-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        BrowserLog = Path.Combine(folder, "opened.txt")
-        File.WriteAllText(Path.Combine(folder, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> '" & BrowserLog & "'" & vbLf)
-        Process.Start("chmod", "+x " & Path.Combine(folder, "xdg-open")).WaitForExit()
-        Environment.SetEnvironmentVariable("PATH", folder & ":" & Environment.GetEnvironmentVariable("PATH"))
+    ' Mono cannot hand a URL to a browser here, but Process.Start first tries to run it as a
+    ' program relative to the working directory: a script there stands in for the browser.
+    Sub ExpectBrowser(ByVal url As String)
+        Dim script As String = Path.GetFullPath(url.Replace("://", ":/"))
+        Directory.CreateDirectory(Path.GetDirectoryName(script))
+        File.WriteAllText(script, "#!/bin/sh" & vbLf & "touch ""$0.opened""" & vbLf)
+        Process.Start("chmod", "+x """ & script & """").WaitForExit()
     End Sub
 
-    Function Opened() As String
-        Threading.Thread.Sleep(300)
-        If Not File.Exists(BrowserLog) Then Return ""
-        Dim lines As String() = File.ReadAllLines(BrowserLog)
-        Return If(lines.Length = 0, "", lines(lines.Length - 1))
+    Function BrowserOpened(ByVal url As String) As Boolean
+        Dim marker As String = Path.GetFullPath(url.Replace("://", ":/")) & ".opened"
+        Dim until As Date = Now.AddSeconds(5)
+        Do Until File.Exists(marker) Or Now > until
+            Threading.Thread.Sleep(100)
+        Loop
+        Return File.Exists(marker)
     End Function
 
 End Module
