@@ -73,6 +73,7 @@ Partial Public Class Form1
         ' The shown site is dropped from sitesfound here, so any edits must be saved first.
         ' Removal shifts later entries down by one, so the same index now addresses the next site.
         sitesfound.Remove(currentindexofsitesfound)
+        maxsitesfound = sitesfound.Count
         For x = 1 To (maxsitesfound)
             If (currentindexofsitesfound) > maxsitesfound Then currentindexofsitesfound = maxsitesfound : Exit For
             currentsitefound = sitesfound.Item(currentindexofsitesfound)

@@ -10,6 +10,9 @@ Module TestHelpers
     Public Const DataFolder As String = "C:\Program Files\Ralveren\Ralverendata"
     Public Const WebPort As Integer = 18080
     Dim webstarted As Boolean
+    Dim mailserver As Process
+    Dim answertimer As Timer
+    Public MailLog As New Text.StringBuilder
 
     Function NewForm() As Form1
         Dim folder As String = Path.Combine(Path.GetTempPath(), "ralveren-" & Guid.NewGuid().ToString("N"))
@@ -97,9 +100,10 @@ Module TestHelpers
     Function Answer(ByVal ParamArray replies() As Action(Of Form)) As List(Of String)
         Dim texts As New List(Of String)
         Dim queue As New Queue(Of Action(Of Form))(replies)
-        Dim timer As New Timer With {.Interval = 200}
         Dim handled As New List(Of Form)
-        AddHandler timer.Tick, Sub()
+        If answertimer IsNot Nothing Then answertimer.Dispose()
+        answertimer = New Timer With {.Interval = 200}
+        AddHandler answertimer.Tick, Sub()
                                    For Each dialog As Form In Application.OpenForms
                                        If Not (TypeOf dialog Is Form1) And dialog.Visible And Not handled.Contains(dialog) Then
                                            handled.Add(dialog)
@@ -110,7 +114,7 @@ Module TestHelpers
                                        End If
                                    Next
                                End Sub
-        timer.Start()
+        answertimer.Start()
         Return texts
     End Function
 
@@ -143,6 +147,50 @@ Module TestHelpers
             Threading.Thread.Sleep(100)
         Loop
         Return File.Exists(marker)
+    End Function
+
+    ' Debian's aiosmtpd on 127.0.0.1:25 stands in for the ISP mail server; what it prints is kept.
+    ' One left by an earlier test run is ended first.
+    Sub StartMailServer(ByVal f As Form1)
+        If mailserver Is Nothing Then
+            Process.Start("pkill", "-f ""^/usr/bin/python3 -u -m aiosmtpd -n -l 127.0.0.1:25""").WaitForExit()
+            mailserver = New Process
+            mailserver.StartInfo = New ProcessStartInfo("timeout", "900 /usr/bin/python3 -u -m aiosmtpd -n -l 127.0.0.1:25") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+            AddHandler mailserver.OutputDataReceived, Sub(sender, line)
+                                                          SyncLock MailLog
+                                                              MailLog.AppendLine(line.Data)
+                                                          End SyncLock
+                                                      End Sub
+            mailserver.Start()
+            mailserver.BeginOutputReadLine()
+            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() mailserver.Kill()
+            Dim until As Date = Now.AddSeconds(10)
+            Do
+                Try
+                    Using client As New Net.Sockets.TcpClient("127.0.0.1", 25)
+                    End Using
+                    Exit Do
+                Catch When Now < until
+                    Threading.Thread.Sleep(200)
+                End Try
+            Loop
+        End If
+        f.TextBox4.Text = "me@mygarden.example"
+        f.TextBox5.Text = "127.0.0.1"
+        f.TextBox6.Text = "Sam Gardener"
+        SMTPusername = "sam"
+        SMTPpassword = "secret"
+    End Sub
+
+    Function MailReceived(ByVal text As String) As Boolean
+        Dim until As Date = Now.AddSeconds(5)
+        Do
+            SyncLock MailLog
+                If MailLog.ToString().Contains(text) Then Return True
+            End SyncLock
+            Threading.Thread.Sleep(100)
+        Loop While Now < until
+        Return False
     End Function
 
 End Module
