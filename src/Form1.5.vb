@@ -336,9 +336,9 @@ Partial Public Class Form1
         For Each finfo In dir
             path = RalverenDataPath + "\email\"
             pathlen = path.Length()
-            ' This drops the directory prefix and the last 4 characters, so ComboBox4 shows
-            ' "linkrequest" where ComboBox3 shows "linkrequest.txt".
-            finfo = Mid(finfo, pathlen + 1, finfo.Length - pathlen - 4)
+            ' This drops the directory prefix, so ComboBox4 shows "linkrequest.txt" as ComboBox3
+            ' does; Button18 opens the email folder joined with this text.
+            finfo = Mid(finfo, pathlen + 1, finfo.Length - pathlen)
             ComboBox4.Items.Add(finfo)
         Next
 

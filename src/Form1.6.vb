@@ -372,6 +372,9 @@ nosave:
 
 
 
+        ' No site is shown: the label holds the designer's text or the empty-list marker.
+        If LinkLabel5.Text = "No URL Selected" Or LinkLabel5.Text = "invalid link" Then Exit Sub
+
         currentindexofsitesfound = 0
 
 
