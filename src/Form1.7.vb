@@ -261,8 +261,10 @@ nextloop1:
             If sanitycheckfail = True Then
                 removesiterecord = CStr(sitesfound(count1))
                 logfile("removed sitefound " & sitesfound(count1))
-                ' Only the in-memory sitesfound list changes here.
+                ' Only the in-memory sitesfound list changes here. The next record moves into this
+                ' position, so the counter steps back with it.
                 sitesfound.Remove(count1)
+                count1 = count1 - 1
                 nonsanitycheck = True
             End If
         Next
@@ -332,8 +334,8 @@ nextloop1:
                 groupline = "¦" & groupline & "¦"
                 grouptext = CStr(readinfo("groups"))
                 ' Replacing "¦name¦" with a single "¦" keeps the separator that ends the previous
-                ' entry.
-                grouptext = grouptext.Replace(groupline, "¦")
+                ' entry; a leading "¦" lets the first group match too, and is cut off again.
+                grouptext = Mid(("¦" & grouptext).Replace(groupline, "¦"), 2)
                 writeinfo("groups", grouptext)
 
                 TreeView1.SelectedNode.Remove()
@@ -422,7 +424,8 @@ nextloop1:
         k = auditurl.IndexOf(".", j + 1)
         defaultpattern = Mid(auditurl, j, k - j + 2)
         litem = New ListViewItem()
-        For Each litem In ListView2.Items
+        ' Over a copy, as Windows enumerates the items, so Mono removes every row too.
+        For Each litem In New ArrayList(ListView2.Items)
             ListView2.Items.Remove(litem)
         Next
         ListView2.Refresh()

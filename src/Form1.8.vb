@@ -199,7 +199,8 @@ Partial Public Class Form1
         End If
 
         itemfound = New ListViewItem
-        For Each itemfound In ListView1.Items
+        ' Over a copy, as Windows enumerates the items, so Mono removes every row too.
+        For Each itemfound In New ArrayList(ListView1.Items)
             ListView1.Items.Remove(itemfound)
         Next
         ListView1.Refresh()
