@@ -102,6 +102,22 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Sub HelpManualAndLicenceLinksOpenTheirPages()
+        Dim f As Form1 = NewForm()
+        Dim pages As String() = {"http://www.product-help.example/docs/instructions.html#tab1", "http://www.product-help.example/docs/instructionsb.html", "http://www.linkpartner.example/purchase.html"}
+        For Each page As String In pages
+            ExpectBrowser(page)
+        Next
+        CallForm(f, "LinkLabel7_LinkClicked", f.LinkLabel7, Nothing)
+        Click(f, f.TabPage1, f.Button3)
+        CallForm(f, "LinkLabel6_LinkClicked", f.LinkLabel6, Nothing)
+        For Each page As String In pages
+            Assert.True(BrowserOpened(page), page)
+        Next
+        f.Close()
+    End Sub
+
+    <Fact>
     Sub WrongLicenceKeyKeepsProjectsLocked()
         Dim f As Form1 = NewForm()
         f.TextBox20.Text = "1111222233334444"
