@@ -129,7 +129,6 @@ Public Class CreateAuditTests
         Assert.Equal(2, f.ListView2.Items.Count)
         Assert.Equal({Rose & "friends.html", Rose, "OK"}, (From cell As ListViewItem.ListViewSubItem In f.ListView2.Items(0).SubItems Select cell.Text).ToArray())
         Assert.Equal({Seeds, Seeds, "FAILED"}, (From cell As ListViewItem.ListViewSubItem In f.ListView2.Items(1).SubItems Select cell.Text).ToArray())
-        Assert.Equal(".mygarden.", Mid("http://www.mygarden.example/", 11, 10))
         f.Close()
     End Sub
 

@@ -7,7 +7,6 @@ Imports System.Reflection
 ' it), on the web stand-in as the proxy.
 Module TestHelpers
 
-    Public Const DataFolder As String = "C:\Program Files\Ralveren\Ralverendata"
     Public Const WebPort As Integer = 18080
     Dim webstarted As Boolean
     Dim mailserver As Process
@@ -59,10 +58,6 @@ Module TestHelpers
     Function Field(ByVal f As Form1, ByVal name As String) As Object
         Return GetType(Form1).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
     End Function
-
-    Sub SetField(ByVal f As Form1, ByVal name As String, ByVal value As Object)
-        GetType(Form1).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, value)
-    End Sub
 
     Function CallForm(ByVal f As Form1, ByVal name As String, ByVal ParamArray args() As Object) As Object
         Return GetType(Form1).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(f, args)
