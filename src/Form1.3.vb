@@ -529,7 +529,7 @@ noresult:
     ''' Positions currentindexofsitesfound on the first site to show, loads the group list, then
     ''' fills the fields for that site.
     ''' </summary>
-    Private Sub TabPage5_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabPage5.Enter
+    Private Sub TabPage5_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         ' this code displays the first found site on entering, code is also used to display current site
 

@@ -371,8 +371,22 @@ Partial Public Class Form1
         InfoGlobal.Add(infoitem & "," & infovalue)
     End Sub
 
+    Dim enteredtab As Object
 
-    Private Sub TabPage1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabPage1.Enter
+    Private Sub TabPages_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabPage1.Enter, TabPage4.Enter, TabPage5.Enter, TabPage6.Enter, TabPage7.Enter, TabPage8.Enter, TabPage9.Enter
+        ' Mono raises Enter again when the focus moves inside the tab; the tab's code runs once per entry.
+        If sender Is enteredtab Then Exit Sub
+        enteredtab = sender
+        If sender Is TabPage1 Then TabPage1_Enter(sender, e)
+        If sender Is TabPage4 Then TabPage4_Enter(sender, e)
+        If sender Is TabPage5 Then TabPage5_Enter(sender, e)
+        If sender Is TabPage6 Then TabPage6_Enter(sender, e)
+        If sender Is TabPage7 Then TabPage7_Enter(sender, e)
+        If sender Is TabPage8 Then TabPage8_Enter(sender, e)
+        If sender Is TabPage9 Then TabPage9_Enter(sender, e)
+    End Sub
+
+    Private Sub TabPage1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ComboBox1.Text = readinfo("combobox1")
         TextBox21.Text = readinfo("textbox21")
         TextBox1.Text = readinfo("textbox1")
@@ -414,7 +428,7 @@ Partial Public Class Form1
         'Nothing here
     End Sub
 
-    Private Sub TabPage4_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabPage4.Enter
+    Private Sub TabPage4_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Label4.Text = "Sites " + sitesfound.Count.ToString
 
         If tooltips = True Then
@@ -426,7 +440,7 @@ Partial Public Class Form1
         ToolStripStatusLabel1.Text = "Project: " & projectSS & "       Ralveren Ready"
     End Sub
 
-    Private Sub TabPage9_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabPage9.Enter
+    Private Sub TabPage9_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         readmailinfo()
 

@@ -314,7 +314,7 @@ Partial Public Class Form1
         Process.Start(RalverenDataPath & "\source.txt")
     End Sub
 
-    Private Sub TabPage6_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabPage6.Enter
+    Private Sub TabPage6_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim finfo As String
         Dim path As String
         Dim pathlen As Integer

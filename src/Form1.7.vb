@@ -33,7 +33,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub TabPage7_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabPage7.Enter
+    Private Sub TabPage7_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim grouptext As String = CStr(readinfo("groups"))
         Dim len1 As Integer = grouptext.Length
         Dim position1 As Integer = 1
@@ -385,7 +385,7 @@ nextloop1:
         Next
     End Sub
 
-    Private Sub TabPage8_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabPage8.Enter
+    Private Sub TabPage8_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim newsiterecord(20) As Object
         Dim newsiterecordstring As String
 

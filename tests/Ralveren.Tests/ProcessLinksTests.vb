@@ -44,6 +44,8 @@ Public Class ProcessLinksTests
         f.ComboBox2.Text = "Rose growers"
         f.TextBox3.Text = "info@rosegarden.example"
         f.TextBox18.Text = "Roses, old and new"
+        f.TextBox18.Focus()
+        f.Button24.Focus()
         Dim texts As List(Of String) = Answer()
         Click(f, f.TabPage5, f.Button24)
         Assert.Equal({"Entry saved"}, texts)

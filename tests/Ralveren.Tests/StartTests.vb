@@ -29,6 +29,8 @@ Public Class StartTests
         Dim f As Form1 = NewForm()
         f.ComboBox1.Text = "http://www.mygarden.example/"
         f.TextBox21.Text = "http://www.mygarden.example"
+        f.TextBox21.Focus()
+        f.TextBox1.Focus()
         f.TextBox1.Text = "garden"
         f.CheckBox4.Checked = True
         ShowTab(f, f.TabPage4)
@@ -53,6 +55,8 @@ Public Class StartTests
         f.TextBox5.Text = "127.0.0.1"
         f.TextBox6.Text = "Sam Gardener"
         f.TextBox20.Text = "1234"
+        f.TextBox5.Focus()
+        f.Button10.Focus()
         Dim texts As List(Of String) = Answer()
         Click(f, f.TabPage9, f.Button10)
         Assert.Equal({"Entry saved"}, texts)
