@@ -44,10 +44,11 @@ Partial Public Class Form1
         If searchMSN = True Then writeinfo("SearchinMSN", "true") : bSESelected = True Else writeinfo("SearchinMSN", "false")
 
 
-        ' Leaving here does not reach StopProcessing, so cleanuponexit is not called. The
-        ' engine choices were already saved by writeinfo above.
+        ' Leaving here does not reach StopProcessing, so cleanuponexit is not called and the
+        ' running flag is cleared here. The engine choices were already saved by writeinfo above.
         If bSESelected = False Then
             MsgBox("Select at least one Search Engine on the Search Engine Page")
+            BackgroundWorker1_running = False
             Exit Sub
         End If
 

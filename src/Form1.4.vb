@@ -71,10 +71,14 @@ Partial Public Class Form1
         Dim currentsitefound As String
         If sitesfound.Count = 0 Then Exit Sub
         ' The shown site is dropped from sitesfound here, so any edits must be saved first.
-        ' Removal shifts later entries down by one, so the same index now addresses the next site.
+        ' Removal shifts later entries down by one, so the same index now addresses the next site;
+        ' the loop steps back one and then forward, as Button6 does.
         sitesfound.Remove(currentindexofsitesfound)
         maxsitesfound = sitesfound.Count
+        If maxsitesfound = 0 Then Exit Sub
+        currentindexofsitesfound -= 1
         For x = 1 To (maxsitesfound)
+            currentindexofsitesfound += 1
             If (currentindexofsitesfound) > maxsitesfound Then currentindexofsitesfound = maxsitesfound : Exit For
             currentsitefound = sitesfound.Item(currentindexofsitesfound)
             ary = ParseRecord(currentsitefound)

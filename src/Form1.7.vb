@@ -438,6 +438,7 @@ nextloop1:
 
             Catch
                 logfile("Failed to get web page " & newsiterecord(6))
+                currenturlasstring = ""
 
             End Try
             ' A page passes when its HTML contains the domain pattern anywhere, not only inside a

@@ -118,7 +118,7 @@ Public Class CreateAuditTests
 
     <Fact>
     Sub AuditChecksEachLinkBackPage()
-        Dim f As Form1 = FormWithSites(Partner(Rose, "Roses", Rose & "friends.html"), Partner(Seeds, "Seeds", Seeds), Partner(Pond, "Ponds"))
+        Dim f As Form1 = FormWithSites(Partner(Rose, "Roses", Rose & "friends.html"), Partner(Pond, "Ponds", Pond & "links.html"), Partner(Seeds, "Seeds", Seeds), Partner("http://www.toolshed.example/", "Tools"))
         f.ComboBox1.Text = "http://www.mygarden.example/"
         ShowTab(f, f.TabPage8)
         For run As Integer = 1 To 2
@@ -126,9 +126,10 @@ Public Class CreateAuditTests
             Click(f, f.TabPage8, f.Button25)
             Assert.Equal({"Audit complete"}, texts)
         Next
-        Assert.Equal(2, f.ListView2.Items.Count)
+        Assert.Equal(3, f.ListView2.Items.Count)
         Assert.Equal({Rose & "friends.html", Rose, "OK"}, (From cell As ListViewItem.ListViewSubItem In f.ListView2.Items(0).SubItems Select cell.Text).ToArray())
-        Assert.Equal({Seeds, Seeds, "FAILED"}, (From cell As ListViewItem.ListViewSubItem In f.ListView2.Items(1).SubItems Select cell.Text).ToArray())
+        Assert.Equal({Pond & "links.html", Pond, "FAILED"}, (From cell As ListViewItem.ListViewSubItem In f.ListView2.Items(1).SubItems Select cell.Text).ToArray())
+        Assert.Equal({Seeds, Seeds, "FAILED"}, (From cell As ListViewItem.ListViewSubItem In f.ListView2.Items(2).SubItems Select cell.Text).ToArray())
         f.Close()
     End Sub
 

@@ -49,6 +49,11 @@ Public Class FindLinksTests
         Assert.Equal({"Select at least one Search Engine on the Search Engine Page"}, texts)
         Assert.Empty(Sites(f))
         Assert.Equal(0, Field(f, "URLsfound").Count)
+        f.CheckBox3.CheckState = CheckState.Checked
+        Click(f, f.TabPage4, f.Button1)
+        Assert.True(f.BackgroundWorker1.IsBusy)
+        f.Button2.PerformClick()
+        WaitForWorker(f)
         f.Close()
     End Sub
 

@@ -66,17 +66,21 @@ Public Class ProcessLinksTests
 
     <Fact>
     Sub DeleteSiteShowsTheNextOne()
-        Dim f As Form1 = FormWithSites(SiteRecord(Rose, titledescr:="R¦r"), SiteRecord(Seeds, titledescr:="S¦s"), SiteRecord(Pond, titledescr:="P¦p"), SiteRecord("http://www.toolshed.example/", titledescr:="T¦t"))
+        Dim f As Form1 = FormWithSites(SiteRecord(Rose, titledescr:="R¦r"), SiteRecord(Seeds, titledescr:="S¦s", phrase:="False"), SiteRecord(Pond, titledescr:="P¦p"), SiteRecord("http://www.toolshed.example/", titledescr:="T¦t"))
         ShowTab(f, f.TabPage5)
+        f.CheckBox1.CheckState = CheckState.Checked
         Click(f, f.TabPage5, f.Button9)
-        Assert.Equal(Seeds, f.LinkLabel3.Text)
+        Assert.Equal(Pond, f.LinkLabel3.Text)
+        f.CheckBox1.CheckState = CheckState.Unchecked
         Click(f, f.TabPage5, f.Button6)
         Click(f, f.TabPage5, f.Button9)
-        Assert.Equal("http://www.toolshed.example/", f.LinkLabel3.Text)
+        Assert.Equal(Pond, f.LinkLabel3.Text)
         Click(f, f.TabPage5, f.Button9)
         Assert.Equal(Seeds, f.LinkLabel3.Text)
         Assert.Equal(1, Sites(f).Count)
         Assert.Equal(Seeds, Record(f, Seeds)(1))
+        Click(f, f.TabPage5, f.Button9)
+        Assert.Empty(Sites(f))
         f.Close()
     End Sub
 
