@@ -1,4 +1,5 @@
 Public Class MaintenanceTests
+    Implements IDisposable
 
     Const Rose As String = "http://www.rosegarden.example/"
     Const Seeds As String = "http://www.seedshop.example/"
@@ -184,6 +185,10 @@ Public Class MaintenanceTests
         Assert.Equal("Roses  old^~and new¦*** Description not found ***", stored)
         Assert.Equal("Roses  old" & vbCrLf & "and new", CallForm(f, "TitlenDescriptionFromString", "Roses  old^~and new"))
         f.Close()
+    End Sub
+
+    Sub Dispose() Implements IDisposable.Dispose
+        StopMailServer()
     End Sub
 
 End Class

@@ -1,4 +1,5 @@
 Public Class ProcessLinksTests
+    Implements IDisposable
 
     Const Rose As String = "http://www.rosegarden.example/"
     Const Seeds As String = "http://www.seedshop.example/"
@@ -174,6 +175,10 @@ Public Class ProcessLinksTests
         f.tab5addgroup()
         Assert.Equal("Roses¦Ponds¦Water lilies¦", f.readinfo("groups"))
         f.Close()
+    End Sub
+
+    Sub Dispose() Implements IDisposable.Dispose
+        StopMailServer()
     End Sub
 
 End Class

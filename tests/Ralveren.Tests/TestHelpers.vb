@@ -145,12 +145,11 @@ Module TestHelpers
     End Function
 
     ' Debian's aiosmtpd on 127.0.0.1:25 stands in for the ISP mail server; what it prints is kept.
-    ' One left by an earlier test run is ended first.
+    ' The test class that starts it ends it with StopMailServer when the test is over.
     Sub StartMailServer(ByVal f As Form1)
         If mailserver Is Nothing Then
-            Process.Start("pkill", "-f ""^/usr/bin/python3 -u -m aiosmtpd -n -l 127.0.0.1:25""").WaitForExit()
             mailserver = New Process
-            mailserver.StartInfo = New ProcessStartInfo("timeout", "900 /usr/bin/python3 -u -m aiosmtpd -n -l 127.0.0.1:25") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+            mailserver.StartInfo = New ProcessStartInfo("/usr/bin/python3", "-u -m aiosmtpd -n -l 127.0.0.1:25") With {.UseShellExecute = False, .RedirectStandardOutput = True}
             AddHandler mailserver.OutputDataReceived, Sub(sender, line)
                                                           SyncLock MailLog
                                                               MailLog.AppendLine(line.Data)
@@ -158,7 +157,6 @@ Module TestHelpers
                                                       End Sub
             mailserver.Start()
             mailserver.BeginOutputReadLine()
-            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() mailserver.Kill()
             Dim until As Date = Now.AddSeconds(10)
             Do
                 Try
@@ -175,6 +173,13 @@ Module TestHelpers
         f.TextBox6.Text = "Sam Gardener"
         SMTPusername = "sam"
         SMTPpassword = "secret"
+    End Sub
+
+    Sub StopMailServer()
+        If mailserver Is Nothing Then Exit Sub
+        mailserver.Kill()
+        mailserver.WaitForExit()
+        mailserver = Nothing
     End Sub
 
     Function MailReceived(ByVal text As String) As Boolean
