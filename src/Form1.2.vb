@@ -339,6 +339,7 @@ Partial Public Class Form1
                 currenturlasstring = ConvertStreamToString(GetHttpStream(sitename))   ' get the main home page of the target site
             Catch
                 logfile("Failed to get web page " & sitename)
+                currenturlasstring = ""
             End Try
 
 
@@ -475,6 +476,7 @@ StopProcessing:
             currenturlasstring = ConvertStreamToString(GetHttpStream(nsitename))
         Catch
             logfile("Failed to get web page " & nsitename)
+            currenturlasstring = ""
         End Try
 
         m = r.Match(currenturlasstring)
@@ -539,6 +541,7 @@ StopProcessing:
             currenturlasstring = ConvertStreamToString(GetHttpStream(nsitename))
         Catch
             logfile("Failed to get web page in getSEresults " & nsitename)
+            currenturlasstring = ""
         End Try
 
         m = r.Match(currenturlasstring)
@@ -611,6 +614,7 @@ StopProcessing:
             currenturlasstring = ConvertStreamToString(GetHttpStream(nsitename))
         Catch
             logfile("Failed to get web page " & nsitename)
+            currenturlasstring = ""
         End Try
 
         ' Next, we loop for each www. on the current page and add the sites found to the collections
@@ -636,7 +640,7 @@ StopProcessing:
 
 
             pagepos = currenturlasstring.IndexOf("/", Urlpos) + 1
-            If pagepos = -1 Then Exit While
+            If pagepos = 0 Then Exit While
             ' The scan resumes just after this slash, so the Continue While lines below move
             ' on rather than rescanning the same spot.
             startoffset = pagepos

@@ -19,11 +19,10 @@ Partial Public Class Form1
         searchSEurl = firstSEurl & searchSEstring & secondSEurl
 
         Try
-            ' If the fetch fails, currenturlasstring is not assigned, so the text from the
-            ' previous fetch is scanned again.
             currenturlasstring = ConvertStreamToString(GetHttpStream(searchSEurl))
         Catch ex As Exception
             logfile("Failed to get web page " & searchSEurl)
+            currenturlasstring = ""
         End Try
 
         '  ******* go through the entire search result page getting the links from from the search result ****
@@ -47,7 +46,7 @@ Partial Public Class Form1
             End If
 
             desiredendIndex = currenturlasstring.IndexOf("/", desiredIndex) + 1
-            If desiredendIndex = -1 Then Exit While
+            If desiredendIndex = 0 Then Exit While
 
             ' implementing a length limit on urls extracted from html
             ' theresult limits the html search insert of www. search results to less than 50 characters between www. and /
@@ -585,7 +584,7 @@ noresult:
         Groupbox.Clear()
         ComboBox2.Items.Clear()
 
-        While groupstringleng - counter > 1
+        While groupstringleng - counter > 0
 
             intCommaPosition = groupstring.IndexOf("¦", counter)
             If intCommaPosition <> -1 Then
@@ -639,9 +638,9 @@ noresult:
                     currenturlasstring = ConvertStreamToString(GetHttpStream(searchsitesa(1)))
                 Catch
                     logfile("Failed to get web page " & searchsitesa(1))
+                    currenturlasstring = ""
                 End Try
 
-                ' If the fetch failed, this parses whatever page text was fetched last.
                 gettitandcont5(currenturlasstring)
 
             End If
@@ -769,6 +768,7 @@ noresult:
                 currenturlasstring = ConvertStreamToString(GetHttpStream(searchsitesa(1)))
             Catch
                 logfile("Failed to get web page " & searchsitesa(1))
+                currenturlasstring = ""
             End Try
 
             gettitandcont5(currenturlasstring)
@@ -858,6 +858,7 @@ noresult:
                 currenturlasstring = ConvertStreamToString(GetHttpStream(searchsitesa(1)))
             Catch
                 logfile("Failed to get web page " & searchsitesa(1))
+                currenturlasstring = ""
             End Try
 
             gettitandcont5(currenturlasstring)

@@ -18,17 +18,18 @@ Partial Public Class Form1
         Dim currentsitefound As String
         Dim currentsitefoundarray(20) As Object
         Dim ary(20) As Object
-        ' The counter is 1-based like the Collection. When the loop exits it holds the position of
-        ' the matching entry, which writearraytositesfound uses as the slot to replace. If nothing
-        ' matches, nothing is written.
-        currentindexofsitesfound = 0
+        ' The counter is 1-based like the Collection. On a match currentindexofsitesfound takes the
+        ' position of the matching entry, which writearraytositesfound uses as the slot to replace.
+        ' If nothing matches, nothing is written and the index stays on the shown site.
+        Dim x As Integer = 0
         For Each currentsitefound In sitesfound 'Read each entry in the collection sitesfound
-            currentindexofsitesfound = currentindexofsitesfound + 1
+            x = x + 1
 
             ary = ParseRecord(currentsitefound)
 
             ' Only the label text is trimmed, so the stored URL must match it exactly.
             If ary(1) = Trim(LinkLabel3.Text) Then
+                currentindexofsitesfound = x
                 ary(3) = "processed" 'Status
                 If TextBox3.Text = "" Then
                     ary(4) = "Use Form" 'Login to comment
@@ -104,12 +105,11 @@ Partial Public Class Form1
             TextBox18.Text = TitlenDescriptionFromString(Mid$(titdescsource, 1, titdescsource.IndexOf(("¦"))))
             TextBox2.Text = TitlenDescriptionFromString(Mid$(titdescsource, (titdescsource.IndexOf(("¦"))) + 2, titdescsource.Length - titdescsource.IndexOf(("¦"))))
         Else
-            ' On failure only a log line is written, and the parse below runs on whatever
-            ' currenturlasstring held before.
             Try
                 currenturlasstring = ConvertStreamToString(GetHttpStream(ary(1)))
             Catch
                 logfile("Failed to get web page " & ary(1))
+                currenturlasstring = ""
             End Try
             gettitandcont5(currenturlasstring)
         End If
@@ -132,8 +132,8 @@ Partial Public Class Form1
             ' The +8 is 7 for "<title>" plus 1 to turn IndexOf's 0-based result into Mid's 1-based
             ' start. With "<title>" at index 10 and "Hi</title>" after it, start is 18 and the end
             ' is 19+1=20, so the length 2 gives "Hi".
-            lookforstart = currenturlasstring.IndexOf("<title>", 1, 3000) + 8
-            lookforendB = currenturlasstring.IndexOf("</title>", lookforstart, 500) + 1
+            lookforstart = currenturlasstring.IndexOf("<title>", 1, Math.Min(3000, currenturlasstring.Length - 1)) + 8
+            lookforendB = currenturlasstring.IndexOf("</title>", lookforstart, Math.Min(500, currenturlasstring.Length - lookforstart)) + 1
             resulttitle = Mid(currenturlasstring, lookforstart, lookforendB - lookforstart)
         Catch : resulttitle = "** Title not found **"
         End Try
@@ -147,11 +147,11 @@ Partial Public Class Form1
             currenturlasstring = currenturlasstring.Replace("DESCRIPTION", "description")
             currenturlasstring = currenturlasstring.Replace("Content=", "content=")
             currenturlasstring = currenturlasstring.Replace("CONTENT=", "content=")
-            lookforstart2 = currenturlasstring.IndexOf("description", 1, 3000)
+            lookforstart2 = currenturlasstring.IndexOf("description", 1, Math.Min(3000, currenturlasstring.Length - 1))
             ' The +9 is 8 for "content=" plus 1 for Mid. The result starts at the character after
             ' "=" and runs up to the next ">", so content="Hi"> yields "Hi" with its quotes.
-            lookforstart2 = currenturlasstring.IndexOf("content=", lookforstart2, 3000) + 9
-            lookforendB2 = currenturlasstring.IndexOf(">", lookforstart2, 500) + 1
+            lookforstart2 = currenturlasstring.IndexOf("content=", lookforstart2, Math.Min(3000, currenturlasstring.Length - lookforstart2)) + 9
+            lookforendB2 = currenturlasstring.IndexOf(">", lookforstart2, Math.Min(500, currenturlasstring.Length - lookforstart2)) + 1
             lookfor = Mid(currenturlasstring, lookforstart2, lookforendB2 - lookforstart2)
         Catch : lookfor = "** Description not found **"
         End Try
@@ -168,8 +168,8 @@ Partial Public Class Form1
 
         Try
             currenturlasstring = currenturlasstring.Replace("TITLE>", "title>")
-            lookforstart = currenturlasstring.IndexOf("<title>", 1, 3000) + 8
-            lookforendB = currenturlasstring.IndexOf("</title>", lookforstart, 500) + 1
+            lookforstart = currenturlasstring.IndexOf("<title>", 1, Math.Min(3000, currenturlasstring.Length - 1)) + 8
+            lookforendB = currenturlasstring.IndexOf("</title>", lookforstart, Math.Min(500, currenturlasstring.Length - lookforstart)) + 1
             resulttitle = Mid(currenturlasstring, lookforstart, lookforendB - lookforstart)
         Catch : resulttitle = "** Title not found **"
         End Try
@@ -181,9 +181,9 @@ Partial Public Class Form1
             currenturlasstring = currenturlasstring.Replace("DESCRIPTION", "description")
             currenturlasstring = currenturlasstring.Replace("Content=", "content=")
             currenturlasstring = currenturlasstring.Replace("CONTENT=", "content=")
-            lookforstart2 = currenturlasstring.IndexOf("description", 1, 3000)
-            lookforstart2 = currenturlasstring.IndexOf("content=", lookforstart2, 3000) + 9
-            lookforendB2 = currenturlasstring.IndexOf(">", lookforstart2, 500) + 1
+            lookforstart2 = currenturlasstring.IndexOf("description", 1, Math.Min(3000, currenturlasstring.Length - 1))
+            lookforstart2 = currenturlasstring.IndexOf("content=", lookforstart2, Math.Min(3000, currenturlasstring.Length - lookforstart2)) + 9
+            lookforendB2 = currenturlasstring.IndexOf(">", lookforstart2, Math.Min(500, currenturlasstring.Length - lookforstart2)) + 1
             lookfor = Mid(currenturlasstring, lookforstart2, lookforendB2 - lookforstart2)
         Catch : lookfor = "** Description not found **"
         End Try

@@ -86,6 +86,7 @@ Partial Public Class Form1
         mailSUBJECTstring = texties.ReadLine 'first line is email subject
         mailSUBJECTstring = replaceconstants(mailSUBJECTstring)
         mailTEXTstring = texties.ReadToEnd 'rest of file
+        texties.Close()
         mailTEXTstring = replaceconstants(mailTEXTstring) & vbCrLf & "Created with Ralveren"
         ' This is reset before the dialog, so only a True set during this dialog sends mail and a
         ' value left over from an earlier send cannot.
@@ -358,9 +359,9 @@ Partial Public Class Form1
         Groupbox.Clear()
         ComboBox5.Items.Clear()
         ' Groups are stored as one string with every entry ending in "¦". The loop stops once
-        ' fewer than two characters remain after strptr, so an empty groups string adds nothing.
+        ' no characters remain from strptr on, so an empty groups string adds nothing.
         ' For "a¦bb¦", it adds "a", then "bb".
-        Do Until pointer - strptr <= 1
+        Do Until pointer - strptr <= 0
             groupsindex = groupinfo.IndexOf("¦", strptr)
             'if found get everything up to character after
             If groupsindex <> -1 Then
@@ -478,12 +479,14 @@ Partial Public Class Form1
                 currenturlasstring = ConvertStreamToString(GetHttpStream(thisrecord(1)))
             Catch
                 logfile("Failed to get web page " & thisrecord(1))
+                currenturlasstring = ""
             End Try
         Else
             Try
                 currenturlasstring = ConvertStreamToString(GetHttpStream(thisrecord(1)))
             Catch
                 logfile("Failed to get web page " & thisrecord(1))
+                currenturlasstring = ""
             End Try
             gettitandcont6(currenturlasstring)
         End If
@@ -556,12 +559,18 @@ Partial Public Class Form1
         If res Then
             TextBox19.Text = TitlenDescriptionFromString(Mid(titcont, 1, titcont.IndexOf("¦"))) 'title
             TextBox17.Text = TitlenDescriptionFromString(Mid(titcont, titcont.IndexOf("¦") + 2, titcont.Length - titcont.IndexOf("¦")))
-
+            Try
+                currenturlasstring = ConvertStreamToString(GetHttpStream(thisrecord(1)))
+            Catch
+                logfile("Failed to get web page " & thisrecord(1))
+                currenturlasstring = ""
+            End Try
         Else
             Try
                 currenturlasstring = ConvertStreamToString(GetHttpStream(thisrecord(1)))
             Catch
                 logfile("Failed to get web page " & thisrecord(1))
+                currenturlasstring = ""
             End Try
             gettitandcont6(currenturlasstring)
         End If

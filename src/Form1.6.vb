@@ -41,7 +41,9 @@ Partial Public Class Form1
             End Try
             WebBrowser5.Visible = True
         Else
+            ' Already on the first match, so there is nothing to move to.
             maintsitesfoundindex = 1
+            Exit Sub
         End If
 
         TextBox13.Text = sitetoview(10)
@@ -58,12 +60,19 @@ Partial Public Class Form1
             ' Mid is 1-based but IndexOf is 0-based. For "Ab¦Cd", IndexOf gives 2, so Mid(s, 1, 2)
             ' is "Ab" and Mid(s, 4, 3) is "Cd". A length past the end is tolerated by Mid.
             TextBox17.Text = TitlenDescriptionFromString(Mid(titleandescr, titleandescr.IndexOf("¦") + 2, titleandescr.Length - titleandescr.IndexOf("¦")))
+            Try
+                currenturlasstring = ConvertStreamToString(GetHttpStream(sitetoview(1)))
+            Catch
+                logfile("Failed to get web page " & sitetoview(1))
+                currenturlasstring = ""
+            End Try
         Else
 
             Try
                 currenturlasstring = ConvertStreamToString(GetHttpStream(sitetoview(1)))
             Catch
                 logfile("Failed to get web page " & sitetoview(1))
+                currenturlasstring = ""
             End Try
 
             gettitandcont6(currenturlasstring)
@@ -94,8 +103,9 @@ Partial Public Class Form1
             If sitetoview(1) = LinkLabel5.Text Then
                 sitesfound.Remove(counter)
                 ' After the removal, maintsitesfoundindex points at the record that followed the
-                ' deleted one. It is clamped below when it passes the end.
-                maintsitesfound.Remove(maintsitesfoundindex)
+                ' deleted one. It is clamped below when it passes the end. Index 0, set by
+                ' Button17 for a new site, has no entry in maintsitesfound.
+                If maintsitesfoundindex > 0 Then maintsitesfound.Remove(maintsitesfoundindex)
                 Exit For
             End If
         Next
@@ -193,12 +203,19 @@ Partial Public Class Form1
         If titleandescr.Contains("¦") Then
             TextBox19.Text = TitlenDescriptionFromString(Mid(titleandescr, 1, titleandescr.IndexOf("¦")))
             TextBox17.Text = TitlenDescriptionFromString(Mid(titleandescr, titleandescr.IndexOf("¦") + 2, titleandescr.Length - titleandescr.IndexOf("¦")))
+            Try
+                currenturlasstring = ConvertStreamToString(GetHttpStream(sitetoview(1)))
+            Catch
+                logfile("Failed to get web page " & sitetoview(1))
+                currenturlasstring = ""
+            End Try
         Else
 
             Try
                 currenturlasstring = ConvertStreamToString(GetHttpStream(sitetoview(1)))
             Catch
                 logfile("Failed to get web page " & sitetoview(1))
+                currenturlasstring = ""
             End Try
 
             gettitandcont6(currenturlasstring)
@@ -268,6 +285,7 @@ Partial Public Class Form1
                 mailSUBJECTstring = replaceconstantsmaint(mailSUBJECTstring)
 
                 mailTEXTstring = sr.ReadToEnd
+                sr.Close()
                 mailTEXTstring = replaceconstantsmaint(mailTEXTstring) & vbCrLf & _
                     "Created with Ralveren"
 
@@ -340,6 +358,9 @@ nosave:
             TextBox19.Text = AddnewsiteTitle
             TextBox17.Text = AddnewsiteDescr
             LinkLabel5.Text = AddnewsiteURL
+            ' No e-mail has gone to the new site yet; these are the texts AddToSitesfound stores.
+            TextBox13.Text = "No Email sent"
+            ComboBox4.Text = "Select email text"
             WebBrowser5.ScriptErrorsSuppressed = True ' crawler
             Try
                 WebBrowser5.Navigate(New Uri(AddnewsiteURL))
@@ -452,6 +473,13 @@ nosave:
         ' if here then site not found in list and a new record to be added
         For i = 1 To 10
             sitetoview(i) = ""
+        Next i
+        ' A site added by hand was not crawled. Its other fields are written as AddToSitesfound
+        ' writes them, so sanitycheck keeps the record.
+        sitetoview(8) = "0"
+        sitetoview(9) = "False"
+        For i = 12 To 19
+            sitetoview(i) = "blank" & (i - 8)
         Next i
         sitetoview(1) = LinkLabel5.Text
         sitetoview(2) = LinkLabel5.Text

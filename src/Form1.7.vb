@@ -44,12 +44,13 @@ Partial Public Class Form1
         Dim newsiterecord(20) As Object
 
         Groupbox.Clear()
+        ComboBox5.Items.Clear()
 
         ' Groups are stored as one string of entries, each followed by "¦". position1 is the
         ' 1-based start of the next entry, used by Mid. Passing it to the 0-based IndexOf skips
         ' that entry's first character, which cannot be the separator. Example: "A¦BB¦" gives "A"
         ' (sep 1, length 1-1+1) and then "BB" (start 3, sep 4, length 2).
-        Do Until len1 - position1 <= 1
+        Do Until len1 - position1 <= 0
             searchpos = grouptext.IndexOf("¦", position1)
             If searchpos <> -1 Then
                 groupinline = ""
@@ -103,8 +104,8 @@ Partial Public Class Form1
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             TextBox14.Text = FolderBrowserDialog1.SelectedPath
+            writeinfo("Directoryfolder", FolderBrowserDialog1.SelectedPath)
         End If
-        writeinfo("Directoryfolder", FolderBrowserDialog1.SelectedPath)
     End Sub
 
     Private Sub Button20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button20.Click
@@ -280,6 +281,7 @@ nextloop1:
     End Sub
 
     Private Sub Button23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button23.Click
+        If TreeView1.SelectedNode Is Nothing Then Exit Sub
         If TreeView1.SelectedNode.FullPath.ToString = "Directory" Then Exit Sub
         ' Site nodes show the record's URL as their text, so a selected site is ignored here, not
         ' deleted.
@@ -323,7 +325,8 @@ nextloop1:
                     End If
                 Next
 
-                directoryfilename = groupline & ".html"
+                ' Button21 writes the page name without spaces.
+                directoryfilename = groupline.Replace(" ", "") & ".html"
                 pathtodirectory = TextBox14.Text
                 Try
                     My.Computer.FileSystem.DeleteFile(pathtodirectory & "\" & directoryfilename)
@@ -350,7 +353,7 @@ nextloop1:
         len1 = grouptext1.Length
         Groupbox.Clear()
 
-        Do Until len1 - position1 <= 1
+        Do Until len1 - position1 <= 0
             firstcomma = grouptext1.IndexOf("¦", position1)
             If firstcomma <> -1 Then
                 Dim groupEntry As String = ""
@@ -422,7 +425,13 @@ nextloop1:
         auditurl = CStr(ComboBox1.Text)
         j = auditurl.IndexOf(".") + 1
         k = auditurl.IndexOf(".", j + 1)
-        defaultpattern = Mid(auditurl, j, k - j + 2)
+        If k = -1 Then
+            ' With fewer than two periods the host's first label is used: "http://garden.example/"
+            ' gives "garden.".
+            defaultpattern = Replace(auditurl, "http://", "").Split("."c, "/"c)(0) & "."
+        Else
+            defaultpattern = Mid(auditurl, j, k - j + 2)
+        End If
         litem = New ListViewItem()
         ' Over a copy, as Windows enumerates the items, so Mono removes every row too.
         For Each litem In New ArrayList(ListView2.Items)

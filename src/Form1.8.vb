@@ -35,6 +35,7 @@ Partial Public Class Form1
         ' The selected row's text is matched against field 6 of each site record, and field 1 of
         ' the matching record is copied. If no record matches, the last record parsed is used. If
         ' the list is empty, the array stays all Nothing.
+        If ListView2.SelectedItems.Count = 0 Then Exit Sub
         tempb = ListView2.SelectedItems(0).Text
         For Each s In sitesfound
             tempa = ParseRecord(s)
@@ -184,7 +185,13 @@ Partial Public Class Form1
         Else
             y1 = c1.IndexOf(".")
             i = c1.IndexOf(".", y1 + 1)
-            subfolder = Mid(c1, y1 + 2, i - y1 - 1)
+            If i = -1 Then
+                ' With fewer than two periods the host's first label is used: "http://garden.example/"
+                ' gives "garden".
+                subfolder = Replace(c1, "http://", "").Split("."c, "/"c)(0)
+            Else
+                subfolder = Mid(c1, y1 + 2, i - y1 - 1)
+            End If
             RalverenDataPath = "C:\Program Files\Ralveren\Ralverendata\" & subfolder
             projectSS = subfolder
         End If
@@ -303,9 +310,8 @@ Partial Public Class Form1
             ComboBox1.Items.Clear()
             ' Mid is one-based and IndexOf is zero-based, which is why the length adds 1 and the
             ' next start adds 2. For "a.b.c¦d.e.f¦", the first pass finds "¦" at index 5 and takes
-            ' Mid(…, 1, 5). The next start is 7, and the loop stops once fewer than two characters
-            ' remain.
-            While commaposition - periodposition > 1
+            ' Mid(…, 1, 5). The next start is 7, and the loop stops once no characters remain.
+            While commaposition - periodposition > 0
                 x = tempca.IndexOf("¦", periodposition)
                 If x <> -1 Then
                     tempc = ""

@@ -199,7 +199,7 @@ Partial Public Class Form1
             ' entry at 1-based pos, and pos + 2 is the first character after it. For "abc¦de¦",
             ' pos 3 gives "abc" and st becomes 5; pos 6 then gives "de" and st becomes 8, which
             ' ends the loop.
-            Do While leng - st > 1
+            Do While leng - st > 0
                 pos = url.IndexOf("¦", st)
                 If pos <> -1 Then
                     url1 = ""

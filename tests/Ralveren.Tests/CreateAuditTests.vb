@@ -87,6 +87,8 @@ Public Class CreateAuditTests
         f.TextBox14.Text = Path.GetFullPath("pages")
         Directory.CreateDirectory("pages")
         File.WriteAllText(Path.Combine("pages", "Roses.html"), "old page")
+        f.TreeView1.SelectedNode = Nothing
+        Click(f, f.TabPage7, f.Button23)
         Dim root As TreeNode = f.TreeView1.Nodes(0)
         f.TreeView1.SelectedNode = root.Nodes(1)
         Dim texts As List(Of String) = Answer(Reply(DialogResult.Yes))
@@ -130,6 +132,10 @@ Public Class CreateAuditTests
         Assert.Equal({Rose & "friends.html", Rose, "OK"}, (From cell As ListViewItem.ListViewSubItem In f.ListView2.Items(0).SubItems Select cell.Text).ToArray())
         Assert.Equal({Pond & "links.html", Pond, "FAILED"}, (From cell As ListViewItem.ListViewSubItem In f.ListView2.Items(1).SubItems Select cell.Text).ToArray())
         Assert.Equal({Seeds, Seeds, "FAILED"}, (From cell As ListViewItem.ListViewSubItem In f.ListView2.Items(2).SubItems Select cell.Text).ToArray())
+        f.ComboBox1.Text = "http://mygarden.example/"
+        Answer()
+        Click(f, f.TabPage8, f.Button25)
+        Assert.Equal("OK", f.ListView2.Items(0).SubItems(2).Text)
         f.Close()
     End Sub
 
@@ -140,6 +146,8 @@ Public Class CreateAuditTests
         ShowTab(f, f.TabPage8)
         Answer()
         Click(f, f.TabPage8, f.Button25)
+        Click(f, f.TabPage8, f.Button26)
+        Assert.Equal("", f.TextBox7.Text)
         f.ListView2.Items(0).Selected = True
         Dim texts As List(Of String) = Answer()
         Click(f, f.TabPage8, f.Button26)
@@ -181,6 +189,11 @@ Public Class CreateAuditTests
         Assert.Equal(Pond, Record(f, Pond)(1))
         Assert.Equal(1, Sites(f).Count)
         Assert.Equal(1, f.ListView1.Items.Count)
+        f.ComboBox1.SelectedIndex = -1
+        f.ComboBox1.Text = "http://pondlife.example/"
+        Answer()
+        CallForm(f, "gobuttoncode")
+        Assert.Equal("C:\Program Files\Ralveren\Ralverendata\pondlife", Field(f, "RalverenDataPath"))
         f.Close()
     End Sub
 

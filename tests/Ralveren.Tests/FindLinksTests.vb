@@ -104,6 +104,9 @@ Public Class FindLinksTests
     <Fact>
     Sub ResultRulesSkipExcludedAndRepeatedSites()
         Dim f As Form1 = NewForm()
+        CallForm(f, "getSEresults", "http://www.gone.example/", "", "")
+        CallForm(f, "getYahooSEresults", "http://www.toolshed.example/contact.txt", "", "")
+        Assert.Equal(0, Field(f, "URLsfound").Count)
         CallForm(f, "getSEresults", "http://www.google.com/search?q=", "garden", "&start=0&gl=us")
         CallForm(f, "getSEresults", "http://www.google.com/search?q=", "garden", "&start=0&gl=us")
         Dim found As New List(Of String)

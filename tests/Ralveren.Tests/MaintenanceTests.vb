@@ -57,6 +57,25 @@ Public Class MaintenanceTests
     End Sub
 
     <Fact>
+    Sub PageThatCannotBeLoadedShowsNoOtherSitesTitle()
+        Const Gone As String = "http://www.gone.example/"
+        Dim f As Form1 = FindSites("example", SiteRecord(Rose), SiteRecord(Gone & "1/"), SiteRecord(Pond), SiteRecord(Gone & "2/"), SiteRecord(Gone & "3/"))
+        Assert.Equal("The Rose Garden - Growing roses at home", f.TextBox19.Text)
+        Click(f, f.TabPage6, f.Button15)
+        Assert.Equal("** Title not found **", f.TextBox19.Text)
+        Click(f, f.TabPage6, f.Button15)
+        Click(f, f.TabPage6, f.Button16)
+        Assert.Equal(Gone & "2/", f.LinkLabel5.Text)
+        Assert.Equal("** Title not found **", f.TextBox19.Text)
+        f.TextBox7.Text = "rose"
+        Click(f, f.TabPage6, f.Button13)
+        f.TextBox7.Text = Gone & "3/"
+        Click(f, f.TabPage6, f.Button13)
+        Assert.Equal("** Title not found **", f.TextBox19.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
     Sub SaveWritesLinkBackAndGroup()
         Dim f As Form1 = FindSites("rose", SiteRecord(Rose), SiteRecord(Seeds))
         f.TextBox15.Text = Rose & "friends.html"
@@ -117,6 +136,25 @@ Public Class MaintenanceTests
         f.TextBox7.Text = "birdtable"
         Click(f, f.TabPage6, f.Button13)
         Assert.Equal("1", f.Label20.Text)
+        Dim texts As List(Of String) = Answer()
+        Click(f, f.TabPage7, f.Button22)
+        Assert.Equal({"sanity check found no errors"}, texts)
+
+        ' Delete right after saving a new site, and Previous after adding one already stored.
+        For Each url As String In {"http://www.fernery.example/", Rose}
+            Answer(Sub(dialog)
+                       Dim add As Addnewsite = dialog
+                       add.TextBox1.Text = url
+                       add.Button1.PerformClick()
+                   End Sub)
+            Click(f, f.TabPage6, f.Button17)
+            Answer()
+            Click(f, f.TabPage6, f.Button19)
+            Click(f, f.TabPage6, If(url = Rose, f.Button14, f.Button16))
+        Next
+        Assert.Null(Record(f, "http://www.fernery.example/"))
+        Assert.Equal(Rose, f.LinkLabel5.Text)
+        Assert.Equal(2, Sites(f).Count)
         f.Close()
     End Sub
 

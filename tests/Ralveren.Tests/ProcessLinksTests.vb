@@ -83,6 +83,40 @@ Public Class ProcessLinksTests
         Click(f, f.TabPage5, f.Button9)
         Assert.Empty(Sites(f))
         f.Close()
+
+        ' A save that matches no stored URL leaves the shown site the one to delete.
+        f = FormWithSites(SiteRecord(" " & Rose, titledescr:="R¦r"), SiteRecord(Seeds, titledescr:="S¦s"))
+        ShowTab(f, f.TabPage5)
+        Answer()
+        Click(f, f.TabPage5, f.Button24)
+        Click(f, f.TabPage5, f.Button9)
+        Assert.Equal({SiteRecord(Seeds, titledescr:="S¦s")}, Sites(f))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Sub PageThatCannotBeLoadedShowsNoOtherSitesTitle()
+        Const Gone As String = "http://www.gone.example/"
+        Dim f As Form1 = FormWithSites(SiteRecord(Gone & "1/", "processed"), SiteRecord(Rose), SiteRecord(Pond), SiteRecord(Gone & "2/"), SiteRecord(Seeds), SiteRecord(Gone & "3/"), SiteRecord(Gone & "4/"))
+        ShowTab(f, f.TabPage5)
+        Assert.Equal("The Rose Garden - Growing roses at home", f.TextBox18.Text)
+        Click(f, f.TabPage5, f.Button5)
+        Assert.Equal("** Title not found **", f.TextBox18.Text)
+        Click(f, f.TabPage5, f.Button6)
+        Click(f, f.TabPage5, f.Button6)
+        Click(f, f.TabPage5, f.Button6)
+        Assert.Equal(Gone & "2/", f.LinkLabel3.Text)
+        Assert.Equal("** Title not found **", f.TextBox18.Text)
+        Click(f, f.TabPage5, f.Button6)
+        Click(f, f.TabPage5, f.Button9)
+        Assert.Equal(Gone & "3/", f.LinkLabel3.Text)
+        Assert.Equal("** Title not found **", f.TextBox18.Text)
+        f.TextBox7.Text = "rose"
+        Click(f, f.TabPage6, f.Button13)
+        ShowTab(f, f.TabPage5)
+        Assert.Equal(Gone & "4/", f.LinkLabel3.Text)
+        Assert.Equal("** Title not found **", f.TextBox18.Text)
+        f.Close()
     End Sub
 
     <Fact>
@@ -138,7 +172,14 @@ Public Class ProcessLinksTests
     <Fact>
     Sub TitleAndDescriptionParsing()
         Dim f As Form1 = NewForm()
-        CallForm(f, "gettitandcont5", "<html><TITLE>Short page</TITLE></html>")
+        Dim shortpage As String = "<html><TITLE>Short page</TITLE><META NAME=""DESCRIPTION"" CONTENT=""Few words""></html>"
+        CallForm(f, "gettitandcont5", shortpage)
+        Assert.Equal("Short page", f.TextBox18.Text)
+        Assert.Equal("""Few words""", f.TextBox2.Text)
+        CallForm(f, "gettitandcont6", shortpage)
+        Assert.Equal("Short page", f.TextBox19.Text)
+        Assert.Equal("""Few words""", f.TextBox17.Text)
+        CallForm(f, "gettitandcont5", "<html>No title</html>")
         Assert.Equal("** Title not found **", f.TextBox18.Text)
         Assert.Equal("** Description not found **", f.TextBox2.Text)
         Dim page As String = "<html><head><TITLE>Roses</TITLE><META NAME=""DESCRIPTION"" CONTENT=""All about roses""></head>" & New String(" "c, 3200) & "</html>"
