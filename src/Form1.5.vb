@@ -555,23 +555,20 @@ Partial Public Class Form1
         titcont = thisrecord(7)
         Dim res As Boolean
 
+        ' The page is fetched whether or not title and description are stored, so Label26 shows
+        ' this site's source.
+        Try
+            currenturlasstring = ConvertStreamToString(GetHttpStream(thisrecord(1)))
+        Catch
+            logfile("Failed to get web page " & thisrecord(1))
+            currenturlasstring = ""
+        End Try
         res = titcont.Contains("¦")
         If res Then
             TextBox19.Text = TitlenDescriptionFromString(Mid(titcont, 1, titcont.IndexOf("¦"))) 'title
             TextBox17.Text = TitlenDescriptionFromString(Mid(titcont, titcont.IndexOf("¦") + 2, titcont.Length - titcont.IndexOf("¦")))
-            Try
-                currenturlasstring = ConvertStreamToString(GetHttpStream(thisrecord(1)))
-            Catch
-                logfile("Failed to get web page " & thisrecord(1))
-                currenturlasstring = ""
-            End Try
+
         Else
-            Try
-                currenturlasstring = ConvertStreamToString(GetHttpStream(thisrecord(1)))
-            Catch
-                logfile("Failed to get web page " & thisrecord(1))
-                currenturlasstring = ""
-            End Try
             gettitandcont6(currenturlasstring)
         End If
 

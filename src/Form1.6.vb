@@ -55,26 +55,18 @@ Partial Public Class Form1
 
         titleandescr = sitetoview(7)
 
+        Try
+            currenturlasstring = ConvertStreamToString(GetHttpStream(sitetoview(1)))
+        Catch
+            logfile("Failed to get web page " & sitetoview(1))
+            currenturlasstring = ""
+        End Try
         If titleandescr.Contains("¦") Then
             TextBox19.Text = TitlenDescriptionFromString(Mid(titleandescr, 1, titleandescr.IndexOf("¦")))
             ' Mid is 1-based but IndexOf is 0-based. For "Ab¦Cd", IndexOf gives 2, so Mid(s, 1, 2)
             ' is "Ab" and Mid(s, 4, 3) is "Cd". A length past the end is tolerated by Mid.
             TextBox17.Text = TitlenDescriptionFromString(Mid(titleandescr, titleandescr.IndexOf("¦") + 2, titleandescr.Length - titleandescr.IndexOf("¦")))
-            Try
-                currenturlasstring = ConvertStreamToString(GetHttpStream(sitetoview(1)))
-            Catch
-                logfile("Failed to get web page " & sitetoview(1))
-                currenturlasstring = ""
-            End Try
         Else
-
-            Try
-                currenturlasstring = ConvertStreamToString(GetHttpStream(sitetoview(1)))
-            Catch
-                logfile("Failed to get web page " & sitetoview(1))
-                currenturlasstring = ""
-            End Try
-
             gettitandcont6(currenturlasstring)
 
         End If
@@ -200,24 +192,16 @@ Partial Public Class Form1
 
         titleandescr = sitetoview(7)
 
+        Try
+            currenturlasstring = ConvertStreamToString(GetHttpStream(sitetoview(1)))
+        Catch
+            logfile("Failed to get web page " & sitetoview(1))
+            currenturlasstring = ""
+        End Try
         If titleandescr.Contains("¦") Then
             TextBox19.Text = TitlenDescriptionFromString(Mid(titleandescr, 1, titleandescr.IndexOf("¦")))
             TextBox17.Text = TitlenDescriptionFromString(Mid(titleandescr, titleandescr.IndexOf("¦") + 2, titleandescr.Length - titleandescr.IndexOf("¦")))
-            Try
-                currenturlasstring = ConvertStreamToString(GetHttpStream(sitetoview(1)))
-            Catch
-                logfile("Failed to get web page " & sitetoview(1))
-                currenturlasstring = ""
-            End Try
         Else
-
-            Try
-                currenturlasstring = ConvertStreamToString(GetHttpStream(sitetoview(1)))
-            Catch
-                logfile("Failed to get web page " & sitetoview(1))
-                currenturlasstring = ""
-            End Try
-
             gettitandcont6(currenturlasstring)
 
         End If
