@@ -470,12 +470,12 @@ StopProcessing:
     ''' </summary>
     Sub getSElinkresults(ByVal firstSEurl As String, ByVal LinkURLstring As String, ByVal secondSEurl As String)
 
-        Dim nsitename As String = firstSEurl & LinkURLstring & secondSEurl
+        Dim searchSEurl As String = firstSEurl & LinkURLstring & secondSEurl
 
         Try
-            currenturlasstring = ConvertStreamToString(GetHttpStream(nsitename))
+            currenturlasstring = ConvertStreamToString(GetHttpStream(searchSEurl))
         Catch
-            logfile("Failed to get web page " & nsitename)
+            logfile("Failed to get web page " & searchSEurl)
             currenturlasstring = ""
         End Try
 
@@ -535,12 +535,12 @@ StopProcessing:
 
         Dim j As Integer
         Dim Url_is_root As Boolean
-        Dim nsitename As String = firstSEurl & searchSEstring & secondSEurl
+        Dim searchSEurl As String = firstSEurl & searchSEstring & secondSEurl
 
         Try
-            currenturlasstring = ConvertStreamToString(GetHttpStream(nsitename))
+            currenturlasstring = ConvertStreamToString(GetHttpStream(searchSEurl))
         Catch
-            logfile("Failed to get web page in getSEresults " & nsitename)
+            logfile("Failed to get web page in getSEresults " & searchSEurl)
             currenturlasstring = ""
         End Try
 
@@ -608,12 +608,12 @@ StopProcessing:
         Dim startoffset As Integer = 0
         Dim SiteEx As String = ""
 
-        Dim nsitename As String = firstSEurl & searchSEstring & secondSEurl
+        Dim searchSEurl As String = firstSEurl & searchSEstring & secondSEurl
 
         Try
-            currenturlasstring = ConvertStreamToString(GetHttpStream(nsitename))
+            currenturlasstring = ConvertStreamToString(GetHttpStream(searchSEurl))
         Catch
-            logfile("Failed to get web page " & nsitename)
+            logfile("Failed to get web page " & searchSEurl)
             currenturlasstring = ""
         End Try
 

@@ -67,21 +67,21 @@ Partial Public Class Form1
 
                 theurlresult = "http://" & theurlresult & "/"
 
-                Dim blnSEfound As Boolean = False
+                Dim excludesite As Boolean = False
                 ' Search engine sites and the other listed domains are not collected as targets.
-                If theurlresult.Contains("yahoo") Then blnSEfound = True
-                If theurlresult.Contains("google") Then blnSEfound = True
-                If theurlresult.Contains("msn") Then blnSEfound = True
-                If theurlresult.Contains("overture") Then blnSEfound = True
-                If theurlresult.Contains(".map") Then blnSEfound = True
-                If theurlresult.Contains(".w3.") Then blnSEfound = True
-                If theurlresult.Contains(".ebay.") Then blnSEfound = True
-                If theurlresult.Contains(".kelkoo.") Then blnSEfound = True
-                If theurlresult.Contains(".edu") Then blnSEfound = True
-                If theurlresult.Contains(".gov") Then blnSEfound = True
+                If theurlresult.Contains("yahoo") Then excludesite = True
+                If theurlresult.Contains("google") Then excludesite = True
+                If theurlresult.Contains("msn") Then excludesite = True
+                If theurlresult.Contains("overture") Then excludesite = True
+                If theurlresult.Contains(".map") Then excludesite = True
+                If theurlresult.Contains(".w3.") Then excludesite = True
+                If theurlresult.Contains(".ebay.") Then excludesite = True
+                If theurlresult.Contains(".kelkoo.") Then excludesite = True
+                If theurlresult.Contains(".edu") Then excludesite = True
+                If theurlresult.Contains(".gov") Then excludesite = True
 
 
-                If blnSEfound Then GoTo noresult
+                If excludesite Then GoTo noresult
 
                 ' This only drops a repeat of the one just before it. AddToURLsfound checks the
                 ' whole list.
@@ -540,7 +540,7 @@ noresult:
 
         Dim groupstring As String
         Dim groupstringleng As Integer
-        Dim intCommaPosition As Integer     ' position in general purpose loop get character position
+        Dim intSeparatorPosition As Integer     ' position in general purpose loop get character position
 
         ' The index runs from 1 to maxsitesfound, which is what the clamps in Button5 and Button6
         ' expect.
@@ -581,23 +581,23 @@ noresult:
 
         counter = 1
 
-        Groupbox.Clear()
+        groupcollection.Clear()
         ComboBox2.Items.Clear()
 
         While groupstringleng - counter > 0
 
-            intCommaPosition = groupstring.IndexOf("¦", counter)
-            If intCommaPosition <> -1 Then
+            intSeparatorPosition = groupstring.IndexOf("¦", counter)
+            If intSeparatorPosition <> -1 Then
                 Dim tempstring As String = ""
-                tempstring = Mid(groupstring, counter, intCommaPosition - counter + 1)
+                tempstring = Mid(groupstring, counter, intSeparatorPosition - counter + 1)
 
                 ComboBox2.Items.Add(tempstring)
-                Groupbox.Add(tempstring)
+                groupcollection.Add(tempstring)
 
             End If
 
             ' IndexOf is 0-based, so +2 points Mid at the first character after the ¦.
-            counter = intCommaPosition + 2
+            counter = intSeparatorPosition + 2
 
         End While
 

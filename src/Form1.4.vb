@@ -470,7 +470,7 @@ Partial Public Class Form1
 
     Private Sub TabPage1_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabPage1.Leave
         'If the default is empty then make the default the first entry
-        Dim searchengine1, searchengine2, searchengine3 As Boolean
+        Dim searchGoogle, searchYahoo, searchMSN As Boolean
         If ComboBox1.Text <> "" Then
             ' The default project is written only once, when none exists yet.
             If readinfoGlobal("default") = "" Then
@@ -485,23 +485,21 @@ Partial Public Class Form1
         writeinfo("combobox1", ComboBox1.Text)
         writeinfo("textbox21", TextBox21.Text)
 
-        ' The variable names are crossed, but the mapping is CheckBox3 to Google, CheckBox4 to
-        ' Yahoo and CheckBox5 to MSN. This must match TabPage1_Enter.
-        searchengine1 = CheckBox3.Checked
-        searchengine3 = CheckBox4.Checked
-        searchengine2 = CheckBox5.Checked
+        searchGoogle = CheckBox3.Checked
+        searchYahoo = CheckBox4.Checked
+        searchMSN = CheckBox5.Checked
 
-        If searchengine1 = True Then
+        If searchGoogle = True Then
             writeinfo("SearchinGoogle", "true")
         Else
             writeinfo("SearchinGoogle", "false")
         End If
-        If searchengine3 = True Then
+        If searchYahoo = True Then
             writeinfo("SearchinYahoo", "true")
         Else
             writeinfo("SearchinYahoo", "false")
         End If
-        If searchengine2 = True Then
+        If searchMSN = True Then
             writeinfo("SearchinMSN", "true")
         Else
             writeinfo("SearchinMSN", "false")

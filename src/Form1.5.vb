@@ -355,8 +355,8 @@ Partial Public Class Form1
 
         pointer = groupinfo.Length
         strptr = 1
-        ' Groupbox and ComboBox5 are rebuilt together so their entries stay in the same order.
-        Groupbox.Clear()
+        ' groupcollection and ComboBox5 are rebuilt together so their entries stay in the same order.
+        groupcollection.Clear()
         ComboBox5.Items.Clear()
         ' Groups are stored as one string with every entry ending in "¦". The loop stops once
         ' no characters remain from strptr on, so an empty groups string adds nothing.
@@ -371,7 +371,7 @@ Partial Public Class Form1
                 ' groupsindex 4, it takes 2 characters, "bb".
                 groupstring = Mid(groupinfo, strptr, groupsindex - strptr + 1)
                 ComboBox5.Items.Add(groupstring)
-                Groupbox.Add(groupstring)
+                groupcollection.Add(groupstring)
             End If
 
             ' This skips the separator: 0-based groupsindex plus 1 gives the separator's 1-based

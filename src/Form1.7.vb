@@ -43,7 +43,7 @@ Partial Public Class Form1
         Dim tnode, tvsearchnode As TreeNode
         Dim newsiterecord(20) As Object
 
-        Groupbox.Clear()
+        groupcollection.Clear()
         ComboBox5.Items.Clear()
 
         ' Groups are stored as one string of entries, each followed by "¦". position1 is the
@@ -56,7 +56,7 @@ Partial Public Class Form1
                 groupinline = ""
                 groupinline = Mid$(grouptext, position1, (searchpos - position1 + 1))
                 ComboBox5.Items.Add(groupinline)
-                Groupbox.Add(groupinline)
+                groupcollection.Add(groupinline)
             End If
             position1 = searchpos + 2
         Loop
@@ -65,7 +65,7 @@ Partial Public Class Form1
         TreeView1.Nodes.Clear()
         rootnode = TreeView1.Nodes.Add("Directory")
 
-        For Each strtreeview In Groupbox
+        For Each strtreeview In groupcollection
             With rootnode
                 .Nodes.Add(strtreeview)
             End With
@@ -117,8 +117,8 @@ Partial Public Class Form1
         Dim newsiterecord(20) As Object
         Dim section1group As Collection = New Collection
         Dim section1link As Collection = New Collection
-        Dim recip As Collection = New Collection
-        Dim groupline, dirfilename, sectionstring, section1filename, strDirectory, sectionstring1 As String
+        Dim grouppages As Collection = New Collection
+        Dim groupline, dirfilename, sectionstring, directorypage, strDirectory, grouppage As String
         Dim referringgroup, newsiterecordstring, newsectionstring As String
         Dim noadd As Boolean
         pathtodirectory = CStr(readinfo("Directoryfolder"))
@@ -133,7 +133,7 @@ Partial Public Class Form1
         End If
 
         'delete all existing DIR Files
-        For Each groupline In Groupbox
+        For Each groupline In groupcollection
             ' Page names drop spaces: "Used Cars" becomes "UsedCars.html". Deleting first means a
             ' group with no matching sites still ends up with a freshly written page. A missing
             ' file on the first run is only logged.
@@ -154,13 +154,13 @@ Partial Public Class Form1
             maxlinks = 10
         End If
         'loop to create section link pages
-        For Each groupline In Groupbox
+        For Each groupline In groupcollection
 
             'add the group title
-            Dim section1link2 As String = "</p><FONT SIZE=""6"">" & groupline & "</FONT></p>"
+            Dim grouplinks As String = "</p><FONT SIZE=""6"">" & groupline & "</FONT></p>"
             dirfilename = groupline.Replace(" ", "") & ".html"
             ' Every group's page is listed on the directory page, even when it holds no links.
-            recip.Add(dirfilename)
+            grouppages.Add(dirfilename)
 
             For Each newsiterecordstring In sitesfound
                 newsiterecord = ParseRecord(newsiterecordstring)
@@ -184,7 +184,7 @@ Partial Public Class Form1
                     Dim newsectiontitle As String = WebUtility.HtmlEncode(WebUtility.HtmlDecode(Mid(newsectionstring1, 1, newsectionstring1.IndexOf("¦"))))
                     Dim newsectiondescription As String = WebUtility.HtmlEncode(WebUtility.HtmlDecode(Mid(newsectionstring1, newsectionstring1.IndexOf("¦") + 2)))
                     Dim newsectionurl As String = WebUtility.HtmlEncode(CStr(newsiterecord(1)))
-                    section1link2 = section1link2 & "<p><a href=""" & newsectionurl & """>" & newsectiontitle & "</a></p>" & "</p>" & "<p>" & newsectiondescription & "</p>" _
+                    grouplinks = grouplinks & "<p><a href=""" & newsectionurl & """>" & newsectiontitle & "</a></p>" & "</p>" & "<p>" & newsectiondescription & "</p>" _
                                     & "<p>" & newsectionurl & "</p>" & "<p>" & "&nbsp;" & "</p>"
                 End If
             Next
@@ -196,10 +196,10 @@ nextloop1:
             sectionstring = My.Computer.FileSystem.ReadAllText(RalverenDataPath & "\templates\" & ComboBox7.Text)
             ' The templates must contain the placeholders RALVERENLINKS and RALVERENTITLE; the
             ' directory template must contain RALVERENDIRECTORYLINKS.
-            sectionstring1 = sectionstring.Replace("RALVERENLINKS", section1link2)
-            sectionstring1 = sectionstring1.Replace("RALVERENTITLE", groupline)
+            grouppage = sectionstring.Replace("RALVERENLINKS", grouplinks)
+            grouppage = grouppage.Replace("RALVERENTITLE", groupline)
             Try
-                My.Computer.FileSystem.WriteAllText(pathtodirectory & "\" & dirfilename, sectionstring1, False)
+                My.Computer.FileSystem.WriteAllText(pathtodirectory & "\" & dirfilename, grouppage, False)
             Catch
                 logfile("file not written in DIRECTORY " & dirfilename)
             End Try
@@ -207,15 +207,15 @@ nextloop1:
         Next
 
         referringgroup = ""
-        For Each newsectionstring In recip
+        For Each newsectionstring In grouppages
             referringgroup = referringgroup & "<p><a href=""" & newsectionstring & """>" & newsectionstring & "</a></p>"
         Next
 
         'create directory main page 
         strDirectory = My.Computer.FileSystem.ReadAllText(RalverenDataPath & "\templates\" & ComboBox6.Text)
-        section1filename = strDirectory.Replace("RALVERENDIRECTORYLINKS", referringgroup)
+        directorypage = strDirectory.Replace("RALVERENDIRECTORYLINKS", referringgroup)
         Try
-            My.Computer.FileSystem.WriteAllText(pathtodirectory & "\Directory.html", section1filename, False)
+            My.Computer.FileSystem.WriteAllText(pathtodirectory & "\Directory.html", directorypage, False)
         Catch
             logfile("Directory not written in DIRECTORY ")
 
@@ -293,7 +293,7 @@ nextloop1:
         Dim title1 As String
         Dim style1 As MsgBoxStyle
         Dim response1 As MsgBoxResult
-        Dim firstcomma As Integer
+        Dim separatorpos As Integer
         Dim len1 As Integer
         Dim position1 As Integer = 1
 
@@ -351,16 +351,16 @@ nextloop1:
         'to refresh group box
         Dim grouptext1 As String = CStr(readinfo("groups"))
         len1 = grouptext1.Length
-        Groupbox.Clear()
+        groupcollection.Clear()
 
         Do Until len1 - position1 <= 0
-            firstcomma = grouptext1.IndexOf("¦", position1)
-            If firstcomma <> -1 Then
+            separatorpos = grouptext1.IndexOf("¦", position1)
+            If separatorpos <> -1 Then
                 Dim groupEntry As String = ""
-                groupEntry = Mid$(grouptext1, position1, (firstcomma - position1 + 1))
-                Groupbox.Add(groupEntry)
+                groupEntry = Mid$(grouptext1, position1, (separatorpos - position1 + 1))
+                groupcollection.Add(groupEntry)
             End If
-            position1 = firstcomma + 2
+            position1 = separatorpos + 2
         Loop
 
 

@@ -101,8 +101,8 @@ Partial Public Class Form1
         Dim i As Integer
         Dim mailfolderexists As Boolean
         Dim RalverenDataFlag As Boolean
-        Dim commaposition As Integer
-        Dim periodposition As Integer
+        Dim projurlstrleng As Integer
+        Dim startpos As Integer
 
         Dim itemfound As ListViewItem
         Dim linkbutton As Boolean
@@ -305,20 +305,20 @@ Partial Public Class Form1
         linkbutton = False
         tempca = readinfoGlobal("projurlstr")
         If tempca <> "" Then
-            commaposition = tempca.Length
-            periodposition = 1
+            projurlstrleng = tempca.Length
+            startpos = 1
             ComboBox1.Items.Clear()
             ' Mid is one-based and IndexOf is zero-based, which is why the length adds 1 and the
             ' next start adds 2. For "a.b.c¦d.e.f¦", the first pass finds "¦" at index 5 and takes
             ' Mid(…, 1, 5). The next start is 7, and the loop stops once no characters remain.
-            While commaposition - periodposition > 0
-                x = tempca.IndexOf("¦", periodposition)
+            While projurlstrleng - startpos > 0
+                x = tempca.IndexOf("¦", startpos)
                 If x <> -1 Then
                     tempc = ""
-                    tempc = Mid(tempca, periodposition, x - periodposition + 1)
+                    tempc = Mid(tempca, startpos, x - startpos + 1)
                     ComboBox1.Items.Add(tempc)
                 End If
-                periodposition = x + 2
+                startpos = x + 2
             End While
         End If
         ' With no saved project list, the current name seeds both the drop-down and the global

@@ -29,7 +29,7 @@ Partial Public Class Form1
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
 
     Dim tooltip1 As ToolTip
-    Dim Groupbox As Collection
+    Dim groupcollection As Collection
     Dim auditcollection As Collection
     Dim maxsitesfound As Integer
     Dim OnlyLinkPhrase As Boolean
@@ -49,7 +49,7 @@ Partial Public Class Form1
         InfoGlobal = New Collection
         URLsfoundinSE = New Collection
         maintsitesfound = New Collection
-        Groupbox = New Collection
+        groupcollection = New Collection
         auditcollection = New Collection
         linkurl = New linkURL
         tooltip1 = New ToolTip
