@@ -28,22 +28,22 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button26.Click
-        Dim tempb As String
-        Dim tempa As Object()
+        Dim linkpage As String
+        Dim siterecord As Object()
         Dim s As String
-        tempa = New Object(20) {}
+        siterecord = New Object(20) {}
         ' The selected row's text is matched against field 6 of each site record, and field 1 of
         ' the matching record is copied. If no record matches, the last record parsed is used. If
         ' the list is empty, the array stays all Nothing.
         If ListView2.SelectedItems.Count = 0 Then Exit Sub
-        tempb = ListView2.SelectedItems(0).Text
+        linkpage = ListView2.SelectedItems(0).Text
         For Each s In sitesfound
-            tempa = ParseRecord(s)
-            If tempa(6) = tempb Then
+            siterecord = ParseRecord(s)
+            If siterecord(6) = linkpage Then
                 Exit For
             End If
         Next
-        TextBox7.Text = tempa(1)
+        TextBox7.Text = siterecord(1)
         MsgBox("Domain name copied to" & vbCrLf & "Maitenance tab")
     End Sub
 
@@ -96,9 +96,9 @@ Partial Public Class Form1
         Dim comb1match As Boolean
         Dim tempstr As String
         Dim s As String
-        Dim tempca As String
-        Dim tempc As String
-        Dim i As Integer
+        Dim projurlstr As String
+        Dim projurl As String
+        Dim secondperiod As Integer
         Dim mailfolderexists As Boolean
         Dim RalverenDataFlag As Boolean
         Dim projurlstrleng As Integer
@@ -106,8 +106,8 @@ Partial Public Class Form1
 
         Dim itemfound As ListViewItem
         Dim linkbutton As Boolean
-        Dim tempa As Object()
-        Dim x As Integer
+        Dim siterecord As Object()
+        Dim separatorpos As Integer
 
         ' Whitespace is stripped before the comparison, and items are trimmed, so a padded name is
         ' not added twice.
@@ -120,13 +120,13 @@ Partial Public Class Form1
                     comb1match = True
                 End If
             Next
-            Dim temps As String
+            Dim newprojurlstr As String
             If comb1match = False Then
-                temps = readinfoGlobal("projurlstr")
+                newprojurlstr = readinfoGlobal("projurlstr")
                 ' Every entry ends with "¦". The parser below relies on that terminator to find
                 ' where each name ends.
-                temps = temps & ComboBox1.Text & "¦"
-                writeinfoGlobal("projurlstr", temps)
+                newprojurlstr = newprojurlstr & ComboBox1.Text & "¦"
+                writeinfoGlobal("projurlstr", newprojurlstr)
             End If
         End If
         If My.Computer.FileSystem.FileExists(RalverenDataPath & "\URLsfound.dat") Then
@@ -168,29 +168,29 @@ Partial Public Class Form1
         URLsfound.Clear()
         Info.Clear()
         URLsfoundinSE.Clear()
-        Dim c1 As String
+        Dim chosenproject As String
         Try
             ' SelectedItem is Nothing when the name was typed, so the typed text is used instead.
-            c1 = ComboBox1.SelectedItem.ToString
+            chosenproject = ComboBox1.SelectedItem.ToString
         Catch
-            c1 = ComboBox1.Text
+            chosenproject = ComboBox1.Text
         End Try
-        Dim t3 As String
-        Dim y1 As Integer
+        Dim defaultproject As String
+        Dim firstperiod As Integer
         Dim subfolder As String
-        t3 = readinfoGlobal("default")
-        If c1 = t3 Then
+        defaultproject = readinfoGlobal("default")
+        If chosenproject = defaultproject Then
             RalverenDataPath = "C:\Program Files\Ralveren\Ralverendata"
             projectSS = "Default"
         Else
-            y1 = c1.IndexOf(".")
-            i = c1.IndexOf(".", y1 + 1)
-            If i = -1 Then
+            firstperiod = chosenproject.IndexOf(".")
+            secondperiod = chosenproject.IndexOf(".", firstperiod + 1)
+            If secondperiod = -1 Then
                 ' With fewer than two periods the host's first label is used: "http://garden.example/"
                 ' gives "garden".
-                subfolder = Replace(c1, "http://", "").Split("."c, "/"c)(0)
+                subfolder = Replace(chosenproject, "http://", "").Split("."c, "/"c)(0)
             Else
-                subfolder = Mid(c1, y1 + 2, i - y1 - 1)
+                subfolder = Mid(chosenproject, firstperiod + 2, secondperiod - firstperiod - 1)
             End If
             RalverenDataPath = "C:\Program Files\Ralveren\Ralverendata\" & subfolder
             projectSS = subfolder
@@ -221,18 +221,18 @@ Partial Public Class Form1
                     sitesfound.Add(LineInput(2))
                 End While
                 FileClose(2)
-                tempa = New Object(20) {}
+                siterecord = New Object(20) {}
                 Dim itemcount As Integer = 0
                 For Each s In sitesfound
                     itemcount = itemcount + 1
-                    tempa = ParseRecord(s)
+                    siterecord = ParseRecord(s)
                     Dim lvitem As ListViewItem
                     lvitem = New ListViewItem
-                    lvitem.Text = tempa(1)
+                    lvitem.Text = siterecord(1)
                     ' Record fields 8 and 9 become the second and third columns, and field 1
                     ' becomes the row text.
-                    lvitem.SubItems.Add(tempa(8))
-                    lvitem.SubItems.Add(tempa(9))
+                    lvitem.SubItems.Add(siterecord(8))
+                    lvitem.SubItems.Add(siterecord(9))
                     ListView1.Items.Add(lvitem)
                 Next
                 ToolStripStatusLabel1.Text = "Project: " & projectSS & "       Sitesfound Database loaded"
@@ -303,31 +303,31 @@ Partial Public Class Form1
         ComboBox1.Text = readinfo("combobox1")
         TextBox21.Text = readinfo("textbox21")
         linkbutton = False
-        tempca = readinfoGlobal("projurlstr")
-        If tempca <> "" Then
-            projurlstrleng = tempca.Length
+        projurlstr = readinfoGlobal("projurlstr")
+        If projurlstr <> "" Then
+            projurlstrleng = projurlstr.Length
             startpos = 1
             ComboBox1.Items.Clear()
             ' Mid is one-based and IndexOf is zero-based, which is why the length adds 1 and the
             ' next start adds 2. For "a.b.c¦d.e.f¦", the first pass finds "¦" at index 5 and takes
             ' Mid(…, 1, 5). The next start is 7, and the loop stops once no characters remain.
             While projurlstrleng - startpos > 0
-                x = tempca.IndexOf("¦", startpos)
-                If x <> -1 Then
-                    tempc = ""
-                    tempc = Mid(tempca, startpos, x - startpos + 1)
-                    ComboBox1.Items.Add(tempc)
+                separatorpos = projurlstr.IndexOf("¦", startpos)
+                If separatorpos <> -1 Then
+                    projurl = ""
+                    projurl = Mid(projurlstr, startpos, separatorpos - startpos + 1)
+                    ComboBox1.Items.Add(projurl)
                 End If
-                startpos = x + 2
+                startpos = separatorpos + 2
             End While
         End If
         ' With no saved project list, the current name seeds both the drop-down and the global
         ' list.
         If ComboBox1.Items.Count = 0 And ComboBox1.Text <> "" Then
             ComboBox1.Items.Add(ComboBox1.Text)
-            tempca = readinfoGlobal("projurlstr")
-            tempca = tempca & ComboBox1.Text & "¦"
-            writeinfoGlobal("projurlstr", tempca)
+            projurlstr = readinfoGlobal("projurlstr")
+            projurlstr = projurlstr & ComboBox1.Text & "¦"
+            writeinfoGlobal("projurlstr", projurlstr)
         End If
 
         ComboBox1.Text = readinfo("combobox1")
