@@ -313,8 +313,6 @@ Partial Public Class Form1
 
         ' do below for each URL found
 
-        Dim sitesfoundstring(20) As Object
-
         If debug = False Then
             ' Outside debug mode the site crawl identifies itself by the bot page. The search
             ' phase above always used the browser string set earlier.
@@ -546,8 +544,6 @@ StopProcessing:
 
         m = r.Match(currenturlasstring)
 
-        Dim i As Integer = 0
-
         While m.Success
 
             If Mid(m.Groups(1).Value, 1, 7) = "http://" Or Mid(m.Groups(1).Value, 1, 3) = "www" Then
@@ -622,11 +618,9 @@ StopProcessing:
         Dim pagelength As Integer = currenturlasstring.Length
 
         startoffset = 0
-        Dim LastUrlPos As Integer
         ' Stops when ten or fewer characters remain past the scan offset.
         While pagelength - startoffset > 10
 
-            LastUrlPos = Urlpos
             Urlpos = currenturlasstring.IndexOf("www.", startoffset) + 1
 
 
@@ -634,7 +628,6 @@ StopProcessing:
                 Exit While
             End If
             If Urlpos = 0 Then
-                pagepos = pagepos
                 Exit While
             End If
 

@@ -16,7 +16,6 @@ Partial Public Class Form1
 
     Private Sub tab5save()
         Dim currentsitefound As String
-        Dim currentsitefoundarray(20) As Object
         Dim ary(20) As Object
         ' The counter is 1-based like the Collection. On a match currentindexofsitesfound takes the
         ' position of the matching entry, which writearraytositesfound uses as the slot to replace.
@@ -288,7 +287,6 @@ Partial Public Class Form1
         Dim location As Integer
         Dim infoline As String
         Dim infostr As String
-        Dim lenbeforecomma As Integer
         Dim lenofstring As Integer
         For Each infoline In Info
             location = infoline.IndexOf(",")
@@ -313,7 +311,6 @@ Partial Public Class Form1
         Dim location As Integer
         Dim info As String
         Dim infostr As String
-        Dim lenbeforecomma As Integer
         Dim lenofstring As Integer
         For Each info In InfoGlobal
             location = info.IndexOf(",")
@@ -330,17 +327,13 @@ Partial Public Class Form1
 
 
     Public Sub writeinfo(ByVal infoitem As String, ByVal infovalue As String)
-        Dim infostr As String
         Dim locationofcomma As Integer
         Dim keyitem As Integer = 0
         Dim infoline As String
         Dim stringbeforecomma As String
-        Dim lenbeforecomma As Integer
-        Dim lenofstring As Integer
         For Each infoline In Info
             keyitem = keyitem + 1
             locationofcomma = infoline.IndexOf(",")
-            lenofstring = infoline.Length
             stringbeforecomma = infoline.Substring(0, locationofcomma)
             If stringbeforecomma = infoitem Then
                 ' Replaces in place, keeping the entry's position, just as writearraytositesfound
@@ -354,17 +347,13 @@ Partial Public Class Form1
     End Sub
 
     Public Sub writeinfoGlobal(ByVal infoitem As String, ByVal infovalue As String)
-        Dim infostr As String
         Dim locationofcomma As Integer
         Dim keyitem As Integer = 0
         Dim info As String
         Dim stringbeforecomma As String
-        Dim lenbeforecomma As Integer
-        Dim lenofstring As Integer
         For Each info In InfoGlobal
             keyitem = keyitem + 1
             locationofcomma = info.IndexOf(",")
-            lenofstring = info.Length
             stringbeforecomma = info.Substring(0, locationofcomma)
             If stringbeforecomma = infoitem Then
                 InfoGlobal.Add(infoitem & "," & infovalue, , , keyitem)

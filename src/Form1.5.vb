@@ -509,15 +509,11 @@ Partial Public Class Form1
     End Sub
 
     Private Sub NextOnTab6()
-        Dim sitepointer As Integer
-        Dim thisrecord(20) As Object, orecord(20) As Object
+        Dim thisrecord(20) As Object
 
         savetab6announce = False
         ' The current site is saved before the index moves, so edits apply to the site being left.
         tab6save()
-
-
-        sitepointer = 0
 
 
         maintsitesfoundindex = maintsitesfoundindex + 1

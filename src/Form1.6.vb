@@ -12,14 +12,11 @@ Partial Public Class Form1
     Dim currentindexofsitesfound As Integer
 
     Private Sub PrevOnTab6()
-        Dim i As Integer
         Dim sitetoview(20) As Object
-        Dim hostfromurl As String
         savetab6announce = False
         ' The current edits are saved silently before moving away, so stepping back keeps them.
         tab6save()
         WebBrowser5.Visible = True
-        i = 0
         ' isolate next record 
         maintsitesfoundindex = maintsitesfoundindex - 1
         If maintsitesfoundindex > 0 Then
@@ -78,7 +75,6 @@ Partial Public Class Form1
 
     Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
         Dim targetline As String
-        Dim g As Integer
         Dim sitetoview(20) As Object
         Dim titleandescr As String = ""
         Dim counter As Integer = 0
@@ -229,7 +225,6 @@ Partial Public Class Form1
 
     Private Sub Button18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button18.Click ' run email
         Dim sr As System.IO.StreamReader
-        Dim toemail, subject, content As String
         ' check for use form
         If TextBox16.Text = "Use Form" Then
             ' OK records the contact time in TextBox13 without sending. Cancel jumps to nosave,
@@ -369,10 +364,9 @@ nosave:
     End Sub
 
     Private Sub tab6save()
-        Dim targetline, newline As String
-        Dim i, g As Integer
+        Dim targetline As String
+        Dim i As Integer
         Dim sitetoview(20) As Object
-        Dim newsitetoview(20) As Object
         Dim newsitestring As String
 
 

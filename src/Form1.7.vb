@@ -8,7 +8,6 @@ Partial Public Class Form1
 
 
     Sub tab5addgroup()
-        Dim newitem(20) As Object
         Dim groupline As String
         Dim grouptext As String
         Dim found As Boolean = False
@@ -115,8 +114,6 @@ Partial Public Class Form1
 
     Private Sub Button21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button21.Click
         Dim newsiterecord(20) As Object
-        Dim section1group As Collection = New Collection
-        Dim section1link As Collection = New Collection
         Dim grouppages As Collection = New Collection
         Dim groupline, dirfilename, sectionstring, directorypage, strDirectory, grouppage As String
         Dim referringgroup, newsiterecordstring, newsectionstring As String
@@ -232,7 +229,6 @@ nextloop1:
         Dim sanitycheckfail As Boolean
         Dim nonsanitycheck As Boolean = False
         Dim count1 As Integer = 0
-        Dim removesiterecord As String
 
         For Each groupmember In sitesfound
             sanitycheckfail = False
@@ -260,7 +256,6 @@ nextloop1:
             If newsiterecord(18) = "" Then sanitycheckfail = True
             If newsiterecord(19) = "" Then sanitycheckfail = True
             If sanitycheckfail = True Then
-                removesiterecord = CStr(sitesfound(count1))
                 logfile("removed sitefound " & sitesfound(count1))
                 ' Only the in-memory sitesfound list changes here. The next record moves into this
                 ' position, so the counter steps back with it.
@@ -309,7 +304,6 @@ nextloop1:
                 Dim newsiterecord(20) As Object
                 Dim groupmember As String
                 Dim grouptext As String
-                Dim groupfound As Boolean = False
 
                 groupline = TreeView1.SelectedNode.FullPath.ToString
                 ' FullPath is "Directory\Group". Starting Mid one past the backslash leaves the

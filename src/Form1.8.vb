@@ -105,7 +105,6 @@ Partial Public Class Form1
         Dim startpos As Integer
 
         Dim itemfound As ListViewItem
-        Dim linkbutton As Boolean
         Dim siterecord As Object()
         Dim separatorpos As Integer
 
@@ -222,9 +221,7 @@ Partial Public Class Form1
                 End While
                 FileClose(2)
                 siterecord = New Object(20) {}
-                Dim itemcount As Integer = 0
                 For Each s In sitesfound
-                    itemcount = itemcount + 1
                     siterecord = ParseRecord(s)
                     Dim lvitem As ListViewItem
                     lvitem = New ListViewItem
@@ -302,7 +299,6 @@ Partial Public Class Form1
         End If
         ComboBox1.Text = readinfo("combobox1")
         TextBox21.Text = readinfo("textbox21")
-        linkbutton = False
         projurlstr = readinfoGlobal("projurlstr")
         If projurlstr <> "" Then
             projurlstrleng = projurlstr.Length

@@ -67,11 +67,10 @@ Partial Public Class Form1
     Private Sub checkandcreatedirectories()
 
         Dim record As String
-        Dim i As Integer
         Dim url1 As String
         Dim CR As ListViewItem
 
-        Dim result, result1, unique As Boolean
+        Dim result, result1 As Boolean
 
         If Not My.Computer.FileSystem.DirectoryExists(RalverenDataPath) Then My.Computer.FileSystem.CreateDirectory(RalverenDataPath)
 
@@ -87,9 +86,7 @@ Partial Public Class Form1
                 ' Only fields 1, 8 and 9 of each parsed record are shown, as the item text and two
                 ' subitems.
                 Dim record1(20) As Object
-                i = 0
                 For Each record In sitesfound
-                    i = i + 1
                     record1 = ParseRecord(record)
                     CR = New ListViewItem
                     CR.Text = (record1(1))
@@ -189,7 +186,6 @@ Partial Public Class Form1
 
         Dim url As String
         Dim pos, leng, st As Integer
-        unique = False
         url = readinfoGlobal("projurlstr")
         If url <> "" Then
             leng = url.Length
