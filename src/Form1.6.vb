@@ -570,7 +570,7 @@ sitesaved:
         If groupalreadyinlist = False Then
             ComboBox5.Items.Add(ComboBox5.Text)
             ' add to groups in activities
-            Dim groupsstring As String = CStr(readinfo("groups"))
+            Dim groupsstring As String = readinfo("groups")
             ' Each new group is appended to the stored "groups" value followed by ¦ as its
             ' terminator.
             groupsstring = groupsstring & ComboBox5.Text & "¦"

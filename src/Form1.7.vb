@@ -11,7 +11,7 @@ Partial Public Class Form1
         Dim groupline As String
         Dim grouptext As String
         Dim found As Boolean = False
-        ComboBox2.Text = CStr(removewhitespace(Trim(ComboBox2.Text)))
+        ComboBox2.Text = removewhitespace(Trim(ComboBox2.Text))
         If ComboBox2.Text = "" Then Exit Sub
 
 
@@ -24,7 +24,7 @@ Partial Public Class Form1
         Next
         If found = False Then
             ComboBox2.Items.Add(ComboBox2.Text)
-            grouptext = CStr(readinfo("groups"))
+            grouptext = readinfo("groups")
             ' Each new name is written followed by "¦", matching the format parsed when the tab is
             ' entered.
             grouptext = grouptext & ComboBox2.Text & "¦"
@@ -33,7 +33,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub TabPage7_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim grouptext As String = CStr(readinfo("groups"))
+        Dim grouptext As String = readinfo("groups")
         Dim len1 As Integer = grouptext.Length
         Dim position1 As Integer = 1
         Dim searchpos As Integer
@@ -79,13 +79,13 @@ Partial Public Class Form1
                 For Each tvsearchnode In tnode.Nodes
                     If newsiterecord(5) = tvsearchnode.Text Then
                         ' The node key is the group name and the visible text is the site URL.
-                        tvsearchnode.Nodes.Add(tvsearchnode.Text, CStr(newsiterecord(1)))
+                        tvsearchnode.Nodes.Add(tvsearchnode.Text, newsiterecord(1))
                         Exit For
                     End If
                 Next
             Next
         Next
-        TextBox14.Text = CStr(readinfo("Directoryfolder"))
+        TextBox14.Text = readinfo("Directoryfolder")
         ComboBox6.Text = "RalverenDirectory.html"
         ComboBox7.Text = "RalverenLinks.html"
         If tooltips = True Then
@@ -118,7 +118,7 @@ Partial Public Class Form1
         Dim groupline, dirfilename, sectionstring, directorypage, strDirectory, grouppage As String
         Dim referringgroup, newsiterecordstring, newsectionstring As String
         Dim noadd As Boolean
-        pathtodirectory = CStr(readinfo("Directoryfolder"))
+        pathtodirectory = readinfo("Directoryfolder")
 
         If pathtodirectory = "" Then
             MsgBox("No directory folder selected" & vbCrLf & "Set directory folder on CREATE tab and try again")
@@ -175,12 +175,12 @@ Partial Public Class Form1
                     ' The result is "title¦description". For "Cars¦Best cars", IndexOf gives 4, so
                     ' Mid(1,4) is "Cars" and Mid(6) is "Best cars". Without a "¦", IndexOf returns
                     ' -1 and Mid is given a negative length.
-                    Dim newsectionstring1 As String = TitlenDescriptionFromString(CStr(newsiterecord(7)))
+                    Dim newsectionstring1 As String = TitlenDescriptionFromString(newsiterecord(7))
                     ' Decoding before encoding keeps entities already in the text from being
                     ' escaped twice; "&amp;" stays "&amp;" instead of becoming "&amp;amp;".
                     Dim newsectiontitle As String = WebUtility.HtmlEncode(WebUtility.HtmlDecode(Mid(newsectionstring1, 1, newsectionstring1.IndexOf("¦"))))
                     Dim newsectiondescription As String = WebUtility.HtmlEncode(WebUtility.HtmlDecode(Mid(newsectionstring1, newsectionstring1.IndexOf("¦") + 2)))
-                    Dim newsectionurl As String = WebUtility.HtmlEncode(CStr(newsiterecord(1)))
+                    Dim newsectionurl As String = WebUtility.HtmlEncode(newsiterecord(1))
                     grouplinks = grouplinks & "<p><a href=""" & newsectionurl & """>" & newsectiontitle & "</a></p>" & "</p>" & "<p>" & newsectiondescription & "</p>" _
                                     & "<p>" & newsectionurl & "</p>" & "<p>" & "&nbsp;" & "</p>"
                 End If
@@ -277,10 +277,10 @@ nextloop1:
 
     Private Sub Button23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button23.Click
         If TreeView1.SelectedNode Is Nothing Then Exit Sub
-        If TreeView1.SelectedNode.FullPath.ToString = "Directory" Then Exit Sub
+        If TreeView1.SelectedNode.FullPath = "Directory" Then Exit Sub
         ' Site nodes show the record's URL as their text, so a selected site is ignored here, not
         ' deleted.
-        If TreeView1.SelectedNode.FullPath.ToString.Contains("http://") Then Exit Sub
+        If TreeView1.SelectedNode.FullPath.Contains("http://") Then Exit Sub
 
         Dim groupline, directoryfilename As String
 
@@ -305,7 +305,7 @@ nextloop1:
                 Dim groupmember As String
                 Dim grouptext As String
 
-                groupline = TreeView1.SelectedNode.FullPath.ToString
+                groupline = TreeView1.SelectedNode.FullPath
                 ' FullPath is "Directory\Group". Starting Mid one past the backslash leaves the
                 ' group name; the overlong length is clamped by Mid. "Directory\Cars" gives
                 ' "Cars".
@@ -329,7 +329,7 @@ nextloop1:
                 End Try
 
                 groupline = "¦" & groupline & "¦"
-                grouptext = CStr(readinfo("groups"))
+                grouptext = readinfo("groups")
                 ' Replacing "¦name¦" with a single "¦" keeps the separator that ends the previous
                 ' entry; a leading "¦" lets the first group match too, and is cut off again.
                 grouptext = Mid(("¦" & grouptext).Replace(groupline, "¦"), 2)
@@ -343,7 +343,7 @@ nextloop1:
         End Try
 
         'to refresh group box
-        Dim grouptext1 As String = CStr(readinfo("groups"))
+        Dim grouptext1 As String = readinfo("groups")
         len1 = grouptext1.Length
         groupcollection.Clear()
 
@@ -416,7 +416,7 @@ nextloop1:
         Dim auditurl As String
 
 
-        auditurl = CStr(ComboBox1.Text)
+        auditurl = ComboBox1.Text
         j = auditurl.IndexOf(".") + 1
         k = auditurl.IndexOf(".", j + 1)
         If k = -1 Then
@@ -433,11 +433,11 @@ nextloop1:
         Next
         ListView2.Refresh()
         For Each currentsite In auditcollection
-            newsiterecord = CType(currentsite, Object())
+            newsiterecord = currentsite
             Try 'get and load web page
 
                 ToolStripStatusLabel1.Text = "Project: " & projectSS & "       " & "Auditing " & newsiterecord(6)
-                currenturlasstring = ConvertStreamToString(GetHttpStream(CStr(newsiterecord(6))))
+                currenturlasstring = ConvertStreamToString(GetHttpStream(newsiterecord(6)))
 
             Catch
                 logfile("Failed to get web page " & newsiterecord(6))
@@ -452,7 +452,7 @@ nextloop1:
                 result = "FAILED"
             End If
             litem1 = New ListViewItem
-            litem1.Text = CStr(newsiterecord(6))
+            litem1.Text = newsiterecord(6)
             litem1.SubItems.Add(newsiterecord(1))
             litem1.SubItems.Add(result)
             ListView2.Items.Add(litem1)
