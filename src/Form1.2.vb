@@ -617,7 +617,6 @@ StopProcessing:
 
         Dim pagelength As Integer = currenturlasstring.Length
 
-        startoffset = 0
         ' Stops when ten or fewer characters remain past the scan offset.
         While pagelength - startoffset > 10
 

@@ -29,7 +29,6 @@ Partial Public Class Form1
 
         Dim resultslength As Integer
         resultslength = currenturlasstring.Length
-        intresultscounter = 0
 
         ' Stops once 10 or fewer characters remain after the search position.
         While resultslength - intresultscounter > 10
@@ -90,14 +89,12 @@ Partial Public Class Form1
                     previoustheurlresult = theurlresult
 
                     '  *** parse out url into url (domain) and the full url
-                    Dim url As String = theurlresult
-
                     '    *****   SEARCH result url's processing here *****
 
-                    linkurl.Domain = Mid(url, 1, url.IndexOf("/", 8) + 1)
+                    linkurl.Domain = Mid(theurlresult, 1, theurlresult.IndexOf("/", 8) + 1)
                     ' The url was built with a single trailing slash, so the IndexOf("/", 8) cut
                     ' above keeps the whole string. Domain and FullURL end up the same here.
-                    linkurl.FullURL = url
+                    linkurl.FullURL = theurlresult
 
                     linkurl.Domain = Trim(linkurl.Domain)
                     linkurl.FullURL = Trim(linkurl.FullURL)
@@ -588,8 +585,7 @@ noresult:
 
             intSeparatorPosition = groupstring.IndexOf("¦", counter)
             If intSeparatorPosition <> -1 Then
-                Dim tempstring As String = ""
-                tempstring = Mid(groupstring, counter, intSeparatorPosition - counter + 1)
+                Dim tempstring As String = Mid(groupstring, counter, intSeparatorPosition - counter + 1)
 
                 ComboBox2.Items.Add(tempstring)
                 groupcollection.Add(tempstring)
@@ -617,9 +613,8 @@ noresult:
             ' path.
             LinkLabel4.Text = searchsitesa(1) & "robots.txt"
 
-            Dim nextfoundtitandcontlink As String = ""
+            Dim nextfoundtitandcontlink As String = searchsitesa(7)
 
-            nextfoundtitandcontlink = searchsitesa(7)
 
 
             ' get title and content if not already got 
@@ -751,8 +746,7 @@ noresult:
             logfile("failed with zero sitesfound ")
         End Try
 
-        Dim nextfoundtitandcontlink As String = ""
-        nextfoundtitandcontlink = searchsitesa(7)
+        Dim nextfoundtitandcontlink As String = searchsitesa(7)
 
         ' get title and content if not already got 
         If nextfoundtitandcontlink.Contains("¦") Then
@@ -841,8 +835,7 @@ noresult:
         TextBox12.Text = searchsitesa(10)   ' the date of last Email sent
         ComboBox3.Text = searchsitesa(11)
 
-        Dim nextfoundtitandcontlink As String = ""
-        nextfoundtitandcontlink = searchsitesa(7)
+        Dim nextfoundtitandcontlink As String = searchsitesa(7)
 
         ' get title and content if not already got 
         If nextfoundtitandcontlink.Contains("¦") Then

@@ -95,8 +95,7 @@ Partial Public Class Form1
         If ary(5) <> "ourlinkspage" Then ComboBox2.Text = ary(5)
         TextBox12.Text = ary(10)
         ComboBox3.Text = ary(11)
-        Dim titdescsource As String = ""
-        titdescsource = ary(7)
+        Dim titdescsource As String = ary(7)
         If titdescsource.Contains(("¦")) = True Then
             ' Mid$ is 1-based and IndexOf is 0-based. For "Ab¦Cd", IndexOf gives 2, so this takes
             ' "Ab" and the next line starts at position 4, giving "Cd". Mid clamps a length that

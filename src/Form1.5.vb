@@ -365,7 +365,6 @@ Partial Public Class Form1
             groupsindex = groupinfo.IndexOf("¦", strptr)
             'if found get everything up to character after
             If groupsindex <> -1 Then
-                groupstring = ""
                 ' strptr is a 1-based Mid position, while groupsindex is a 0-based IndexOf result,
                 ' so this length stops just before the separator. For "a¦bb¦" with strptr 3 and
                 ' groupsindex 4, it takes 2 characters, "bb".
@@ -459,12 +458,9 @@ Partial Public Class Form1
 
         'check if title and contents already stored, if not get them
         Dim titcont As String
-        titcont = ""
         titcont = thisrecord(7)
-        Dim res As Boolean
 
-        res = titcont.Contains("¦")
-        If res Then
+        If titcont.Contains("¦") Then
             ' IndexOf is 0-based, so it equals the count of characters before "¦". For "Shop¦Cheap
             ' goods", the index is 4 and the title is "Shop".
             TextBox19.Text = TitlenDescriptionFromString(Mid(titcont, 1, titcont.IndexOf("¦"))) 'title
@@ -547,9 +543,7 @@ Partial Public Class Form1
 
         'check if title and contents already stored, if not get them
         Dim titcont As String
-        titcont = ""
         titcont = thisrecord(7)
-        Dim res As Boolean
 
         ' The page is fetched whether or not title and description are stored, so Label26 shows
         ' this site's source.
@@ -559,8 +553,7 @@ Partial Public Class Form1
             logfile("Failed to get web page " & thisrecord(1))
             currenturlasstring = ""
         End Try
-        res = titcont.Contains("¦")
-        If res Then
+        If titcont.Contains("¦") Then
             TextBox19.Text = TitlenDescriptionFromString(Mid(titcont, 1, titcont.IndexOf("¦"))) 'title
             TextBox17.Text = TitlenDescriptionFromString(Mid(titcont, titcont.IndexOf("¦") + 2, titcont.Length - titcont.IndexOf("¦")))
 

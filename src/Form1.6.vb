@@ -48,9 +48,8 @@ Partial Public Class Form1
         tab6addgroup()
         ' title
 
-        Dim titleandescr As String = ""
+        Dim titleandescr As String = sitetoview(7)
 
-        titleandescr = sitetoview(7)
 
         Try
             currenturlasstring = ConvertStreamToString(GetHttpStream(sitetoview(1)))
@@ -184,7 +183,6 @@ Partial Public Class Form1
         End If
 
 
-        titleandescr = ""
 
         titleandescr = sitetoview(7)
 

@@ -52,7 +52,6 @@ Partial Public Class Form1
         Do Until len1 - position1 <= 0
             searchpos = grouptext.IndexOf("¦", position1)
             If searchpos <> -1 Then
-                groupinline = ""
                 groupinline = Mid$(grouptext, position1, (searchpos - position1 + 1))
                 ComboBox5.Items.Add(groupinline)
                 groupcollection.Add(groupinline)
@@ -60,7 +59,7 @@ Partial Public Class Form1
             position1 = searchpos + 2
         Loop
 
-        Dim rootnode As New TreeNode
+        Dim rootnode As TreeNode
         TreeView1.Nodes.Clear()
         rootnode = TreeView1.Nodes.Add("Directory")
 
@@ -350,8 +349,7 @@ nextloop1:
         Do Until len1 - position1 <= 0
             separatorpos = grouptext1.IndexOf("¦", position1)
             If separatorpos <> -1 Then
-                Dim groupEntry As String = ""
-                groupEntry = Mid$(grouptext1, position1, (separatorpos - position1 + 1))
+                Dim groupEntry As String = Mid$(grouptext1, position1, (separatorpos - position1 + 1))
                 groupcollection.Add(groupEntry)
             End If
             position1 = separatorpos + 2
@@ -426,7 +424,6 @@ nextloop1:
         Else
             defaultpattern = Mid(auditurl, j, k - j + 2)
         End If
-        litem = New ListViewItem()
         ' Over a copy, as Windows enumerates the items, so Mono removes every row too.
         For Each litem In New ArrayList(ListView2.Items)
             ListView2.Items.Remove(litem)

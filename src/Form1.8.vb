@@ -135,7 +135,6 @@ Partial Public Class Form1
         End If
         FileOpen(1, RalverenDataPath & "\URLsfound.dat", OpenMode.Append)
         Dim s1 As String
-        s1 = ""
         For Each s1 In URLsfound
             PrintLine(1, s1)
         Next
@@ -145,7 +144,6 @@ Partial Public Class Form1
         End If
         FileOpen(2, RalverenDataPath & "\Sitesfound.dat", OpenMode.Append)
         Dim s2 As String
-        s2 = ""
         For Each s2 In sitesfound
             PrintLine(2, s2)
         Next
@@ -155,7 +153,6 @@ Partial Public Class Form1
         End If
         FileOpen(3, RalverenDataPath & "\Info.dat", OpenMode.Output)
         Dim s3 As String
-        s3 = ""
         For Each s3 In Info
             PrintLine(3, s3)
         Next
@@ -204,7 +201,6 @@ Partial Public Class Form1
             RalverenDataFlag = True
         End If
 
-        itemfound = New ListViewItem
         ' Over a copy, as Windows enumerates the items, so Mono removes every row too.
         For Each itemfound In New ArrayList(ListView1.Items)
             ListView1.Items.Remove(itemfound)
@@ -220,7 +216,6 @@ Partial Public Class Form1
                     sitesfound.Add(LineInput(2))
                 End While
                 FileClose(2)
-                siterecord = New Object(20) {}
                 For Each s In sitesfound
                     siterecord = ParseRecord(s)
                     Dim lvitem As ListViewItem
@@ -310,7 +305,6 @@ Partial Public Class Form1
             While projurlstrleng - startpos > 0
                 separatorpos = projurlstr.IndexOf("¦", startpos)
                 If separatorpos <> -1 Then
-                    projurl = ""
                     projurl = Mid(projurlstr, startpos, separatorpos - startpos + 1)
                     ComboBox1.Items.Add(projurl)
                 End If

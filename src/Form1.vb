@@ -70,8 +70,6 @@ Partial Public Class Form1
         Dim url1 As String
         Dim CR As ListViewItem
 
-        Dim result, result1 As Boolean
-
         If Not My.Computer.FileSystem.DirectoryExists(RalverenDataPath) Then My.Computer.FileSystem.CreateDirectory(RalverenDataPath)
 
         Try
@@ -175,11 +173,9 @@ Partial Public Class Form1
             MsgBox("Info Global File control problem")
             Exit Sub
         End Try
-        result = My.Computer.FileSystem.DirectoryExists(RalverenDataPath & "\email")
-        If result = False Then CreateEmails()
+        If My.Computer.FileSystem.DirectoryExists(RalverenDataPath & "\email") = False Then CreateEmails()
 
-        result1 = My.Computer.FileSystem.DirectoryExists(RalverenDataPath & "\templates")
-        If result1 = False Then CreateTemplates()
+        If My.Computer.FileSystem.DirectoryExists(RalverenDataPath & "\templates") = False Then CreateTemplates()
 
         ComboBox1.Text = readinfo("combobox1")
         TextBox21.Text = readinfo("textbox21")
@@ -198,7 +194,6 @@ Partial Public Class Form1
             Do While leng - st > 0
                 pos = url.IndexOf("¦", st)
                 If pos <> -1 Then
-                    url1 = ""
                     url1 = Mid(url, st, pos - st + 1)
                     ComboBox1.Items.Add(url1)
                 End If
