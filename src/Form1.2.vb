@@ -408,7 +408,7 @@ Partial Public Class Form1
 
                             Dim nsitename As String = m.Groups(1).Value
                             nsitename = nsitename.Replace(vbCr, "")    ' for multiline strings
-                            nsitename = nsitename.Replace(Chr(10), "")
+                            nsitename = nsitename.Replace(vbLf, "")
                             linkurl.FullURL = nsitename
                             linkurl.Domain = Mid(nsitename, 1, (nsitename.IndexOf("/", 8) + 1))
 
@@ -577,7 +577,7 @@ StopProcessing:
 
                     Dim fullURL As String = m.Groups(1).Value
                     fullURL = fullURL.Replace(vbCr, "")    ' for multiline strings
-                    fullURL = fullURL.Replace(Chr(10), "")
+                    fullURL = fullURL.Replace(vbLf, "")
 
                     linkurl.Domain = Mid(fullURL, 1, (fullURL.IndexOf("/", 8) + 1))
                     linkurl.FullURL = fullURL
@@ -649,7 +649,7 @@ StopProcessing:
                 If domainname.Contains(">") Then Continue While
                 If domainname.Contains("%") Then Continue While
                 If domainname.Contains(",") Then Continue While
-                If domainname.Contains(Chr(34)) Then Continue While ' a " character.
+                If domainname.Contains(ControlChars.Quote) Then Continue While
 
                 domainname = "http://" & domainname & "/"
 
@@ -678,7 +678,7 @@ StopProcessing:
                         SiteEx = domainname
                         Dim fullURL As String = domainname
                         fullURL = fullURL.Replace(vbCr, "")    ' for multiline strings
-                        fullURL = fullURL.Replace(Chr(10), "")
+                        fullURL = fullURL.Replace(vbLf, "")
 
                         linkurl.Domain = Mid(fullURL, 1, (fullURL.IndexOf("/", 8) + 1))
                         linkurl.FullURL = fullURL

@@ -157,13 +157,13 @@ Partial Public Class Form1
             ' edited template with the default text. File number 4 is closed before the next
             ' template reuses it.
             FileOpen(4, RalverenDataPath & "\email\linkrequest.txt", OpenMode.Output)
-            PrintLine(4, "Three way link request to |theirurl|" & Chr(13) & Chr(10) & _
+            PrintLine(4, "Three way link request to |theirurl|" & vbCrLf & _
                     "I have visited your site |theirurl| and feel it would be mutually beneficial to trade links " & _
-                    "As I'm sure you know search engines are now discounting two way links between websites, so I am offering you a link from |yourlinkpage|" & Chr(13) & Chr(10) & _
-                    "in exchange to a link to my site |yoururl|" & Chr(13) & Chr(10) & _
-                    "I have already put your link up and will leave it there for 10 days awaiting your reply" & Chr(13) & Chr(10) & _
-                       "Best regards" & Chr(13) & Chr(10) & _
-                    "|yourname|" & Chr(13) & Chr(10) & _
+                    "As I'm sure you know search engines are now discounting two way links between websites, so I am offering you a link from |yourlinkpage|" & vbCrLf & _
+                    "in exchange to a link to my site |yoururl|" & vbCrLf & _
+                    "I have already put your link up and will leave it there for 10 days awaiting your reply" & vbCrLf & _
+                       "Best regards" & vbCrLf & _
+                    "|yourname|" & vbCrLf & _
                     "|youremail|")
             FileClose(4)
         Catch
@@ -172,10 +172,10 @@ Partial Public Class Form1
 
         Try
             FileOpen(4, RalverenDataPath & "\email\linkaccept.txt", OpenMode.Output)
-            PrintLine(4, "RE: Link from |theirurl| to |yoururl|" & Chr(13) & Chr(10) & _
-                    "I happily accept your offer of a link to |yoururl|. My link back to you is at |yourlinkpage|" & Chr(13) & Chr(10) & _
-                       "Best regards" & Chr(13) & Chr(10) & _
-                    "|yourname|" & Chr(13) & Chr(10) & _
+            PrintLine(4, "RE: Link from |theirurl| to |yoururl|" & vbCrLf & _
+                    "I happily accept your offer of a link to |yoururl|. My link back to you is at |yourlinkpage|" & vbCrLf & _
+                       "Best regards" & vbCrLf & _
+                    "|yourname|" & vbCrLf & _
                     "|youremail|")
             FileClose(4)
         Catch
@@ -183,11 +183,11 @@ Partial Public Class Form1
         End Try
         Try
             FileOpen(4, RalverenDataPath & "\email\linkreminder.txt", OpenMode.Output)
-            PrintLine(4, "Can't find our link |theirurl| to |yoururl|" & Chr(13) & Chr(10) & _
-                    "I can no longer find our link on your site |theirurl|. My link back to you is at |yourlinkpage| " & Chr(13) & Chr(10) & _
-                    "Please let us know if you have deleted or moved our link" & Chr(13) & Chr(10) & _
-                       "Best regards" & Chr(13) & Chr(10) & _
-                    "|yourname|" & Chr(13) & Chr(10) & _
+            PrintLine(4, "Can't find our link |theirurl| to |yoururl|" & vbCrLf & _
+                    "I can no longer find our link on your site |theirurl|. My link back to you is at |yourlinkpage| " & vbCrLf & _
+                    "Please let us know if you have deleted or moved our link" & vbCrLf & _
+                       "Best regards" & vbCrLf & _
+                    "|yourname|" & vbCrLf & _
                     "|youremail|")
             FileClose(4)
         Catch
@@ -203,29 +203,29 @@ Partial Public Class Form1
         End Try
         Dim html As String
         Dim html2 As String
-        html = "<html>" & Chr(13) & Chr(10)
-        html += "<head>" & Chr(13) & Chr(10)
+        html = "<html>" & vbCrLf
+        html += "<head>" & vbCrLf
         ' RALVERENTITLE, RALVERENLINKS and RALVERENDIRECTORYLINKS are written as literal text, so
         ' anything filling these pages must search for these exact spellings.
-        html += "<title>RALVERENTITLE</title>" & Chr(13) & Chr(10)
-        html += "</head>" & Chr(13) & Chr(10)
-        html += "<table border=" & Chr(34) & "0" & Chr(34) & " cellpadding=" & Chr(34) & "6" & Chr(34) & " cellspacing=" & Chr(34) & "0" & Chr(34) & " width=" & Chr(34) & "100%" & Chr(34) & " height=" & Chr(34) & "799" & Chr(34) & ">" & Chr(13) & Chr(10)
-        html += "<tr>" & Chr(13) & Chr(10)
-        html += "<td height=" & Chr(34) & "73" & Chr(34) & "></td>" & Chr(13) & Chr(10)
-        html += "<td height=" & Chr(34) & "73" & Chr(34) & "></td>" & Chr(13) & Chr(10)
-        html += "<td nowrap height=" & Chr(34) & "73" & Chr(34) & ">&nbsp;</td>" & Chr(13) & Chr(10)
-        html += "<td height=" & Chr(34) & "73" & Chr(34) & "></td>" & Chr(13) & Chr(10)
-        html += "<td height=" & Chr(34) & "73" & Chr(34) & ">&nbsp;</td>" & Chr(13) & Chr(10)
-        html += "</tr>" & Chr(13) & Chr(10)
-        html += "<tr>" & Chr(13) & Chr(10)
-        html += "<td valign=" & Chr(34) & "top" & Chr(34) & " width=" & Chr(34) & "16%" & Chr(34) & " height=" & Chr(34) & "702" & Chr(34) & ">&nbsp;</td>" & Chr(13) & Chr(10)
-        html += "<td width=" & Chr(34) & "8" & Chr(34) & " height=" & Chr(34) & "702" & Chr(34) & "></td>" & Chr(13) & Chr(10)
-        html += "<td valign=" & Chr(34) & "top" & Chr(34) & " width=" & Chr(34) & "54%" & Chr(34) & " height=" & Chr(34) & "702" & Chr(34) & ">&nbsp;RALVERENLINKS</td>" & Chr(13) & Chr(10)
-        html += "<td width=" & Chr(34) & "8" & Chr(34) & " height=" & Chr(34) & "702" & Chr(34) & "></td>" & Chr(13) & Chr(10)
-        html += "</tr>" & Chr(13) & Chr(10)
-        html += "</table>" & Chr(13) & Chr(10)
-        html += "</body>" & Chr(13) & Chr(10)
-        html += "</html>" & Chr(13) & Chr(10)
+        html += "<title>RALVERENTITLE</title>" & vbCrLf
+        html += "</head>" & vbCrLf
+        html += "<table border=" & ControlChars.Quote & "0" & ControlChars.Quote & " cellpadding=" & ControlChars.Quote & "6" & ControlChars.Quote & " cellspacing=" & ControlChars.Quote & "0" & ControlChars.Quote & " width=" & ControlChars.Quote & "100%" & ControlChars.Quote & " height=" & ControlChars.Quote & "799" & ControlChars.Quote & ">" & vbCrLf
+        html += "<tr>" & vbCrLf
+        html += "<td height=" & ControlChars.Quote & "73" & ControlChars.Quote & "></td>" & vbCrLf
+        html += "<td height=" & ControlChars.Quote & "73" & ControlChars.Quote & "></td>" & vbCrLf
+        html += "<td nowrap height=" & ControlChars.Quote & "73" & ControlChars.Quote & ">&nbsp;</td>" & vbCrLf
+        html += "<td height=" & ControlChars.Quote & "73" & ControlChars.Quote & "></td>" & vbCrLf
+        html += "<td height=" & ControlChars.Quote & "73" & ControlChars.Quote & ">&nbsp;</td>" & vbCrLf
+        html += "</tr>" & vbCrLf
+        html += "<tr>" & vbCrLf
+        html += "<td valign=" & ControlChars.Quote & "top" & ControlChars.Quote & " width=" & ControlChars.Quote & "16%" & ControlChars.Quote & " height=" & ControlChars.Quote & "702" & ControlChars.Quote & ">&nbsp;</td>" & vbCrLf
+        html += "<td width=" & ControlChars.Quote & "8" & ControlChars.Quote & " height=" & ControlChars.Quote & "702" & ControlChars.Quote & "></td>" & vbCrLf
+        html += "<td valign=" & ControlChars.Quote & "top" & ControlChars.Quote & " width=" & ControlChars.Quote & "54%" & ControlChars.Quote & " height=" & ControlChars.Quote & "702" & ControlChars.Quote & ">&nbsp;RALVERENLINKS</td>" & vbCrLf
+        html += "<td width=" & ControlChars.Quote & "8" & ControlChars.Quote & " height=" & ControlChars.Quote & "702" & ControlChars.Quote & "></td>" & vbCrLf
+        html += "</tr>" & vbCrLf
+        html += "</table>" & vbCrLf
+        html += "</body>" & vbCrLf
+        html += "</html>" & vbCrLf
 
         Try
             FileOpen(4, RalverenDataPath & "\templates\RalverenLinks.html", OpenMode.Output)
@@ -236,27 +236,27 @@ Partial Public Class Form1
         End Try
         ' This template differs from the first only in its title and in its RALVERENDIRECTORYLINKS
         ' token.
-        html2 = "<html>" & Chr(13) & Chr(10)
-        html2 += "<head>" & Chr(13) & Chr(10)
-        html2 += "<title>Directory</title>" & Chr(13) & Chr(10)
-        html2 += "</head>" & Chr(13) & Chr(10)
-        html2 += "<table border=" & Chr(34) & "0" & Chr(34) & " cellpadding=" & Chr(34) & "6" & Chr(34) & " cellspacing=" & Chr(34) & "0" & Chr(34) & " width=" & Chr(34) & "100%" & Chr(34) & " height=" & Chr(34) & "799" & Chr(34) & ">" & Chr(13) & Chr(10)
-        html2 += "<tr>" & Chr(13) & Chr(10)
-        html2 += "<td height=" & Chr(34) & "73" & Chr(34) & "></td>" & Chr(13) & Chr(10)
-        html2 += "<td height=" & Chr(34) & "73" & Chr(34) & "></td>" & Chr(13) & Chr(10)
-        html2 += "<td nowrap height=" & Chr(34) & "73" & Chr(34) & ">&nbsp;</td>" & Chr(13) & Chr(10)
-        html2 += "<td height=" & Chr(34) & "73" & Chr(34) & "></td>" & Chr(13) & Chr(10)
-        html2 += "<td height=" & Chr(34) & "73" & Chr(34) & ">&nbsp;</td>" & Chr(13) & Chr(10)
-        html2 += "</tr>" & Chr(13) & Chr(10)
-        html2 += "<tr>" & Chr(13) & Chr(10)
-        html2 += "<td valign=" & Chr(34) & "top" & Chr(34) & " width=" & Chr(34) & "16%" & Chr(34) & " height=" & Chr(34) & "702" & Chr(34) & ">&nbsp;</td>" & Chr(13) & Chr(10)
-        html2 += "<td width=" & Chr(34) & "8" & Chr(34) & " height=" & Chr(34) & "702" & Chr(34) & "></td>" & Chr(13) & Chr(10)
-        html2 += "<td valign=" & Chr(34) & "top" & Chr(34) & " width=" & Chr(34) & "54%" & Chr(34) & " height=" & Chr(34) & "702" & Chr(34) & ">&nbsp;RALVERENDIRECTORYLINKS</td>" & Chr(13) & Chr(10)
-        html2 += "<td width=" & Chr(34) & "8" & Chr(34) & " height=" & Chr(34) & "702" & Chr(34) & "></td>" & Chr(13) & Chr(10)
-        html2 += "</tr>" & Chr(13) & Chr(10)
-        html2 += "</table>" & Chr(13) & Chr(10)
-        html2 += "</body>" & Chr(13) & Chr(10)
-        html2 += "</html>" & Chr(13) & Chr(10)
+        html2 = "<html>" & vbCrLf
+        html2 += "<head>" & vbCrLf
+        html2 += "<title>Directory</title>" & vbCrLf
+        html2 += "</head>" & vbCrLf
+        html2 += "<table border=" & ControlChars.Quote & "0" & ControlChars.Quote & " cellpadding=" & ControlChars.Quote & "6" & ControlChars.Quote & " cellspacing=" & ControlChars.Quote & "0" & ControlChars.Quote & " width=" & ControlChars.Quote & "100%" & ControlChars.Quote & " height=" & ControlChars.Quote & "799" & ControlChars.Quote & ">" & vbCrLf
+        html2 += "<tr>" & vbCrLf
+        html2 += "<td height=" & ControlChars.Quote & "73" & ControlChars.Quote & "></td>" & vbCrLf
+        html2 += "<td height=" & ControlChars.Quote & "73" & ControlChars.Quote & "></td>" & vbCrLf
+        html2 += "<td nowrap height=" & ControlChars.Quote & "73" & ControlChars.Quote & ">&nbsp;</td>" & vbCrLf
+        html2 += "<td height=" & ControlChars.Quote & "73" & ControlChars.Quote & "></td>" & vbCrLf
+        html2 += "<td height=" & ControlChars.Quote & "73" & ControlChars.Quote & ">&nbsp;</td>" & vbCrLf
+        html2 += "</tr>" & vbCrLf
+        html2 += "<tr>" & vbCrLf
+        html2 += "<td valign=" & ControlChars.Quote & "top" & ControlChars.Quote & " width=" & ControlChars.Quote & "16%" & ControlChars.Quote & " height=" & ControlChars.Quote & "702" & ControlChars.Quote & ">&nbsp;</td>" & vbCrLf
+        html2 += "<td width=" & ControlChars.Quote & "8" & ControlChars.Quote & " height=" & ControlChars.Quote & "702" & ControlChars.Quote & "></td>" & vbCrLf
+        html2 += "<td valign=" & ControlChars.Quote & "top" & ControlChars.Quote & " width=" & ControlChars.Quote & "54%" & ControlChars.Quote & " height=" & ControlChars.Quote & "702" & ControlChars.Quote & ">&nbsp;RALVERENDIRECTORYLINKS</td>" & vbCrLf
+        html2 += "<td width=" & ControlChars.Quote & "8" & ControlChars.Quote & " height=" & ControlChars.Quote & "702" & ControlChars.Quote & "></td>" & vbCrLf
+        html2 += "</tr>" & vbCrLf
+        html2 += "</table>" & vbCrLf
+        html2 += "</body>" & vbCrLf
+        html2 += "</html>" & vbCrLf
         Try
             FileOpen(4, RalverenDataPath & "\templates\RalverenDirectory.html", OpenMode.Output)
             PrintLine(4, html2)
