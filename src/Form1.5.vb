@@ -51,7 +51,7 @@ Partial Public Class Form1
     Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
 
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
-        Dim texties As StreamReader
+        Dim sr As StreamReader
         ' "Use Form" in the target address means contact was made through the site's own form.
         ' Only the time is recorded, and nothing is sent.
         If TextBox3.Text = "Use Form" Then
@@ -73,7 +73,7 @@ Partial Public Class Form1
         mailTOstring = TextBox3.Text
         ' Open file
         Try
-            texties = New System.IO.StreamReader(RalverenDataPath & "\email\" & ComboBox3.Text)
+            sr = New System.IO.StreamReader(RalverenDataPath & "\email\" & ComboBox3.Text)
         Catch
             MsgBox("Problem sending Email" & vbCrLf & "Select Email text from drop down list")
             tab5save()
@@ -83,10 +83,10 @@ Partial Public Class Form1
 
         ' The first line of a template is the subject, and everything after it is the body.
         ' CreateEmails writes the default templates in that layout.
-        mailSUBJECTstring = texties.ReadLine 'first line is email subject
+        mailSUBJECTstring = sr.ReadLine 'first line is email subject
         mailSUBJECTstring = replaceconstants(mailSUBJECTstring)
-        mailTEXTstring = texties.ReadToEnd 'rest of file
-        texties.Close()
+        mailTEXTstring = sr.ReadToEnd 'rest of file
+        sr.Close()
         mailTEXTstring = replaceconstants(mailTEXTstring) & vbCrLf & "Created with Ralveren"
         ' This is reset before the dialog, so only a True set during this dialog sends mail and a
         ' value left over from an earlier send cannot.

@@ -67,8 +67,8 @@ Partial Public Class Form1
     Private Sub checkandcreatedirectories()
 
         Dim record As String
-        Dim url1 As String
-        Dim CR As ListViewItem
+        Dim projurl As String
+        Dim lvitem As ListViewItem
 
         If Not My.Computer.FileSystem.DirectoryExists(RalverenDataPath) Then My.Computer.FileSystem.CreateDirectory(RalverenDataPath)
 
@@ -83,14 +83,14 @@ Partial Public Class Form1
 
                 ' Only fields 1, 8 and 9 of each parsed record are shown, as the item text and two
                 ' subitems.
-                Dim record1(20) As Object
+                Dim siterecord(20) As Object
                 For Each record In sitesfound
-                    record1 = ParseRecord(record)
-                    CR = New ListViewItem
-                    CR.Text = (record1(1))
-                    CR.SubItems.Add(record1(8))
-                    CR.SubItems.Add(record1(9))
-                    ListView1.Items.Add(CR)
+                    siterecord = ParseRecord(record)
+                    lvitem = New ListViewItem
+                    lvitem.Text = (siterecord(1))
+                    lvitem.SubItems.Add(siterecord(8))
+                    lvitem.SubItems.Add(siterecord(9))
+                    ListView1.Items.Add(lvitem)
                 Next
                 ToolStripStatusLabel1.Text = "Project: " & projectSS & "       Sitesfound Database loaded"
             Else
@@ -180,33 +180,33 @@ Partial Public Class Form1
         ComboBox1.Text = readinfo("combobox1")
         TextBox21.Text = readinfo("textbox21")
 
-        Dim url As String
-        Dim pos, leng, st As Integer
-        url = readinfoGlobal("projurlstr")
-        If url <> "" Then
-            leng = url.Length
-            st = 1
+        Dim projurlstr As String
+        Dim separatorpos, projurlstrleng, startpos As Integer
+        projurlstr = readinfoGlobal("projurlstr")
+        If projurlstr <> "" Then
+            projurlstrleng = projurlstr.Length
+            startpos = 1
             ComboBox1.Items.Clear()
-            ' IndexOf is 0-based and Mid is 1-based, so a separator found at 0-based pos ends the
-            ' entry at 1-based pos, and pos + 2 is the first character after it. For "abc¦de¦",
-            ' pos 3 gives "abc" and st becomes 5; pos 6 then gives "de" and st becomes 8, which
-            ' ends the loop.
-            Do While leng - st > 0
-                pos = url.IndexOf("¦", st)
-                If pos <> -1 Then
-                    url1 = Mid(url, st, pos - st + 1)
-                    ComboBox1.Items.Add(url1)
+            ' IndexOf is 0-based and Mid is 1-based, so a separator found at 0-based separatorpos
+            ' ends the entry at 1-based separatorpos, and separatorpos + 2 is the first character
+            ' after it. For "abc¦de¦", separatorpos 3 gives "abc" and startpos becomes 5;
+            ' separatorpos 6 then gives "de" and startpos becomes 8, which ends the loop.
+            Do While projurlstrleng - startpos > 0
+                separatorpos = projurlstr.IndexOf("¦", startpos)
+                If separatorpos <> -1 Then
+                    projurl = Mid(projurlstr, startpos, separatorpos - startpos + 1)
+                    ComboBox1.Items.Add(projurl)
                 End If
-                st = pos + 2
+                startpos = separatorpos + 2
             Loop
         End If
 
         'If combobox is empty (no projects to restore) either bcos Info/InfoGlobal deleted or start for 1st time
         If ComboBox1.Items.Count = 0 And ComboBox1.Text <> "" Then
             ComboBox1.Items.Add(ComboBox1.Text)
-            url = readinfoGlobal("projurlstr")
-            url = url & ComboBox1.Text & "¦"
-            writeinfoGlobal("projurlstr", url)
+            projurlstr = readinfoGlobal("projurlstr")
+            projurlstr = projurlstr & ComboBox1.Text & "¦"
+            writeinfoGlobal("projurlstr", projurlstr)
         End If
         ' These are read again after the project list has been rebuilt, so the shown text matches
         ' the saved value.
